@@ -476,16 +476,16 @@ Public Class frmSearch
 
     Private Sub cmbPower_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbPower.SelectedIndexChanged
         Select Case cmbPower.SelectedIndex
-            Case SearchRules.sNoValues
+            Case SearchRules.Any
                 Me.txtPowerFrom.Enabled = False
                 Me.txtPowerTo.Enabled = False
-            Case SearchRules.sFromTo, SearchRules.sNot
+            Case SearchRules.Between, SearchRules.Except
                 Me.txtPowerFrom.Enabled = True
                 Me.txtPowerTo.Enabled = True
-            Case SearchRules.sFrom, SearchRules.sIs
+            Case SearchRules.NotLower, SearchRules.Equal
                 Me.txtPowerFrom.Enabled = True
                 Me.txtPowerTo.Enabled = False
-            Case SearchRules.sTo
+            Case SearchRules.NotHigher
                 Me.txtPowerFrom.Enabled = False
                 Me.txtPowerTo.Enabled = True
         End Select
@@ -851,16 +851,16 @@ Public Class frmSearch
         Select Case cmbSPrice.SelectedIndex
             ' sFrom and sIs use only the lower box, sTo only the upper box, and sFromTo and sNot
             ' use both.
-            Case SearchRules.sNoValues
+            Case SearchRules.Any
                 Me.txtSPriceFrom.Enabled = False
                 Me.txtSPriceTo.Enabled = False
-            Case SearchRules.sFromTo, SearchRules.sNot
+            Case SearchRules.Between, SearchRules.Except
                 Me.txtSPriceFrom.Enabled = True
                 Me.txtSPriceTo.Enabled = True
-            Case SearchRules.sFrom, SearchRules.sIs
+            Case SearchRules.NotLower, SearchRules.Equal
                 Me.txtSPriceFrom.Enabled = True
                 Me.txtSPriceTo.Enabled = False
-            Case SearchRules.sTo
+            Case SearchRules.NotHigher
                 Me.txtSPriceFrom.Enabled = False
                 Me.txtSPriceTo.Enabled = True
         End Select
@@ -986,16 +986,16 @@ Public Class frmSearch
     Private Sub cmbHeight_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbHeight.SelectedIndexChanged
         ' Блокируем/разблокируем значения
         Select Case cmbHeight.SelectedIndex
-            Case SearchRules.sNoValues
+            Case SearchRules.Any
                 Me.txtHeightFrom.Enabled = False
                 Me.txtHeightTo.Enabled = False
-            Case SearchRules.sFromTo, SearchRules.sNot
+            Case SearchRules.Between, SearchRules.Except
                 Me.txtHeightFrom.Enabled = True
                 Me.txtHeightTo.Enabled = True
-            Case SearchRules.sFrom, SearchRules.sIs
+            Case SearchRules.NotLower, SearchRules.Equal
                 Me.txtHeightFrom.Enabled = True
                 Me.txtHeightTo.Enabled = False
-            Case SearchRules.sTo
+            Case SearchRules.NotHigher
                 Me.txtHeightFrom.Enabled = False
                 Me.txtHeightTo.Enabled = True
         End Select
@@ -1004,16 +1004,16 @@ Public Class frmSearch
     Private Sub cmbLength_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbLength.SelectedIndexChanged
         ' Блокируем/разблокируем значения
         Select Case cmbLength.SelectedIndex
-            Case SearchRules.sNoValues
+            Case SearchRules.Any
                 Me.txtLengthFrom.Enabled = False
                 Me.txtLengthTo.Enabled = False
-            Case SearchRules.sFromTo, SearchRules.sNot
+            Case SearchRules.Between, SearchRules.Except
                 Me.txtLengthFrom.Enabled = True
                 Me.txtLengthTo.Enabled = True
-            Case SearchRules.sFrom, SearchRules.sIs
+            Case SearchRules.NotLower, SearchRules.Equal
                 Me.txtLengthFrom.Enabled = True
                 Me.txtLengthTo.Enabled = False
-            Case SearchRules.sTo
+            Case SearchRules.NotHigher
                 Me.txtLengthFrom.Enabled = False
                 Me.txtLengthTo.Enabled = True
         End Select
@@ -1022,16 +1022,16 @@ Public Class frmSearch
     Private Sub cmbType_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbType.SelectedIndexChanged
         ' Блокируем/разблокируем значения
         Select Case cmbType.SelectedIndex
-            Case SearchRules.sNoValues
+            Case SearchRules.Any
                 Me.txtTypeFrom.Enabled = False
                 Me.txtTypeTo.Enabled = False
-            Case SearchRules.sFromTo, SearchRules.sNot
+            Case SearchRules.Between, SearchRules.Except
                 Me.txtTypeFrom.Enabled = True
                 Me.txtTypeTo.Enabled = True
-            Case SearchRules.sFrom, SearchRules.sIs
+            Case SearchRules.NotLower, SearchRules.Equal
                 Me.txtTypeFrom.Enabled = True
                 Me.txtTypeTo.Enabled = False
-            Case SearchRules.sTo
+            Case SearchRules.NotHigher
                 Me.txtTypeFrom.Enabled = False
                 Me.txtTypeTo.Enabled = True
         End Select
