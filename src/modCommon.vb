@@ -58,7 +58,7 @@ Module modCommon
     ''' </summary>
     ''' <param name="bMode">True - вызов открывает форму обновления</param>
     Public Sub Get_Info_Update(ByVal bMode As Boolean)
-        Dim UpLoc = New Uri("http://www.updates.example/files/freefiles/jh.xml")
+        Dim UpLoc = New Uri(My.Settings.UpdateUrl)
         Dim xtr As System.Xml.XmlTextReader = Nothing
         Try
             xtr = New Xml.XmlTextReader(UpLoc.AbsoluteUri)

@@ -97,6 +97,15 @@ Namespace My
                 Me("UpdatePeriod") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://www.updates.example/files/freefiles/jh.xml")>  _
+        Public ReadOnly Property UpdateUrl() As String
+            Get
+                Return CType(Me("UpdateUrl"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
