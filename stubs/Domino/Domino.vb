@@ -23,18 +23,14 @@ Public Class NotesSession
         m_Initialized = True
     End Sub
 
-    ' Returns Nothing when the database file is not there (and createOnFail is False).
+    ' Returns Nothing when the database file is not there (the program does not ask to create it).
     Public Function GetDatabase(ByVal server As String, ByVal dbFile As String, ByVal createOnFail As Boolean) As NotesDatabase
         If Not m_Initialized Then
             Throw New COMException("Notes session is not initialized")
         End If
 
         Dim fileName As String = DatabaseFile(server, dbFile)
-        If Not File.Exists(fileName) Then
-            If Not createOnFail Then Return Nothing
-            Directory.CreateDirectory(Path.GetDirectoryName(fileName))
-            File.WriteAllText(fileName, "<?xml version=""1.0"" encoding=""utf-8""?>" & vbLf & "<database nextid=""1"" />" & vbLf)
-        End If
+        If Not File.Exists(fileName) Then Return Nothing
         Return New NotesDatabase(fileName)
     End Function
 
@@ -98,20 +94,11 @@ Public Class NotesDatabase
         Return New NotesDocument(Me)
     End Function
 
-    ' Documents that match the selection formula (see Formula), modified after dateTime when one is
-    ' given, at most maxDocs of them unless maxDocs is 0.
+    ' All documents that match the selection formula (see Formula); the program passes no date and
+    ' no maximum.
     Public Function Search(ByVal formula As String, ByVal dateTime As Object, ByVal maxDocs As Integer) As NotesDocumentCollection
         Dim selects As Func(Of NotesDocument, Boolean) = Domino.Formula.Compile(formula)
-        Dim found As New List(Of NotesDocument)
-
-        For Each doc As NotesDocument In AllDocuments()
-            If dateTime IsNot Nothing AndAlso doc.LastModified <= Convert.ToDateTime(dateTime) Then Continue For
-            If selects(doc) Then
-                found.Add(doc)
-                If maxDocs > 0 AndAlso found.Count = maxDocs Then Exit For
-            End If
-        Next
-        Return New NotesDocumentCollection(found)
+        Return New NotesDocumentCollection(AllDocuments().FindAll(Function(doc) selects(doc)))
     End Function
 
     Friend Function AllDocuments() As List(Of NotesDocument)
@@ -192,12 +179,11 @@ Public Class NotesView
         m_Keys.Sort(Function(a, b) String.Compare(a.Key, b.Key, StringComparison.CurrentCultureIgnoreCase))
     End Sub
 
-    ' The first document whose key equals the given one (or begins with it, if not exactMatch),
-    ' letter case aside; Nothing if there is none.
+    ' The first document whose key equals the given one, letter case aside (the program asks for an
+    ' exact match); Nothing if there is none.
     Public Function GetDocumentByKey(ByVal key As String, ByVal exactMatch As Boolean) As NotesDocument
         For Each entry As KeyValuePair(Of String, String) In m_Keys
-            If String.Equals(entry.Key, key, StringComparison.CurrentCultureIgnoreCase) OrElse
-               (Not exactMatch AndAlso entry.Key.StartsWith(key, StringComparison.CurrentCultureIgnoreCase)) Then
+            If String.Equals(entry.Key, key, StringComparison.CurrentCultureIgnoreCase) Then
                 Return m_Database.GetDocumentByID(entry.Value)
             End If
         Next
