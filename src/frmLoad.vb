@@ -94,7 +94,7 @@ Public Class frmLoad
         frmSearch.Top = 0
 
         If frmSearch.Focused = False Then
-            frmSearch.Focus()
+            frmSearch.Activate()
         End If
 
     End Sub
@@ -116,7 +116,7 @@ Public Class frmLoad
         ' must not read it.
         frmMain.pbxTAB_Click(frmMain.pbxTABLow, Nothing)
         If frmMain.Focused = False Then
-            frmMain.Focus()
+            frmMain.Activate()
         End If
 
         frmMain.ResumeLayout()
@@ -133,7 +133,7 @@ Public Class frmLoad
         frmMain.Top = 0
         frmMain.pbxTAB_Click(frmMain.pbxTABDesign, Nothing)
         If frmMain.Focused = False Then
-            frmMain.Focus()
+            frmMain.Activate()
         End If
 
         frmMain.ResumeLayout()
@@ -150,7 +150,7 @@ Public Class frmLoad
         frmMain.Top = 0
         frmMain.pbxTAB_Click(frmMain.pbxTABTop, Nothing)
         If frmMain.Focused = False Then
-            frmMain.Focus()
+            frmMain.Activate()
         End If
 
         frmMain.ResumeLayout()
@@ -167,7 +167,7 @@ Public Class frmLoad
         frmMain.Top = 0
         frmMain.pbxTAB_Click(frmMain.pbxTABParts, Nothing)
         If frmMain.Focused = False Then
-            frmMain.Focus()
+            frmMain.Activate()
         End If
 
         frmMain.ResumeLayout()
@@ -185,7 +185,7 @@ Public Class frmLoad
         frmUH.Left = 0
         frmUH.Top = 0
         If frmUH.Focused = False Then
-            frmUH.Focus()
+            frmUH.Activate()
         End If
 
         frmUH.ResumeLayout()
@@ -204,7 +204,7 @@ Public Class frmLoad
 
 
         If frmCC.Focused = False Then
-            frmCC.Focus()
+            frmCC.Activate()
         End If
 
         frmCC.ResumeLayout()

@@ -37,7 +37,7 @@ Public Class frmMDI
         frmMain.Left = CInt(0)
         frmMain.Top = CInt(0)
         frmMain.pbxTAB_Click(frmMain.pbxTABLow, Nothing)
-        If Not (frmMain.Focused) Then frmMain.Focus()
+        If Not (frmMain.Focused) Then frmMain.Activate()
     End Sub
 
     Private Sub mnuDesign_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDesign.Click
@@ -45,7 +45,7 @@ Public Class frmMDI
         frmMain.Left = CInt(0)
         frmMain.Top = CInt(0)
         frmMain.pbxTAB_Click(frmMain.pbxTABDesign, Nothing)
-        If Not (frmMain.Focused) Then frmMain.Focus()
+        If Not (frmMain.Focused) Then frmMain.Activate()
     End Sub
 
     Private Sub mnuTop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTop.Click
@@ -53,7 +53,7 @@ Public Class frmMDI
         frmMain.Left = CInt(0)
         frmMain.Top = CInt(0)
         frmMain.pbxTAB_Click(frmMain.pbxTABTop, Nothing)
-        If Not (frmMain.Focused) Then frmMain.Focus()
+        If Not (frmMain.Focused) Then frmMain.Activate()
     End Sub
 
     Private Sub mnuParts_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuParts.Click
@@ -61,28 +61,28 @@ Public Class frmMDI
         frmMain.Left = CInt(0)
         frmMain.Top = CInt(0)
         frmMain.pbxTAB_Click(frmMain.pbxTABParts, Nothing)
-        If Not (frmMain.Focused) Then frmMain.Focus()
+        If Not (frmMain.Focused) Then frmMain.Activate()
     End Sub
 
     Private Sub mnuDB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDB.Click
         frmSearch.Show()
         frmSearch.Left = CInt(0)
         frmSearch.Top = CInt(0)
-        If Not (frmSearch.Focused) Then frmSearch.Focus()
+        If Not (frmSearch.Focused) Then frmSearch.Activate()
     End Sub
 
     Private Sub mnuUH_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUH.Click
         frmUH.Show()
         frmUH.Top = CInt(0)
         frmUH.Left = CInt(0)
-        If Not (frmUH.Focused) Then frmUH.Focus()
+        If Not (frmUH.Focused) Then frmUH.Activate()
     End Sub
 
     Private Sub mnuLotus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLotus.Click
         frmAnalize.Show()
         frmAnalize.Top = CInt(0)
         frmAnalize.Left = CInt(0)
-        If Not (frmAnalize.Focused) Then frmAnalize.Focus()
+        If Not (frmAnalize.Focused) Then frmAnalize.Activate()
     End Sub
 
     Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click
@@ -93,14 +93,14 @@ Public Class frmMDI
         frmLoad.Show()
         frmLoad.Top = CInt(0)
         frmLoad.Left = CInt(0)
-        If Not (frmLoad.Focused) Then frmLoad.Focus()
+        If Not (frmLoad.Focused) Then frmLoad.Activate()
     End Sub
 
     Private Sub mnuClimaCanal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuClimaCanal.Click
         frmCC.Show()
         frmCC.Top = CInt(0)
         frmCC.Left = CInt(0)
-        If Not (frmCC.Focused) Then frmCC.Focus()
+        If Not (frmCC.Focused) Then frmCC.Activate()
     End Sub
 
     Private Sub mnuHistory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHistory.Click

@@ -23,6 +23,20 @@ Public Class AppTests
     End Sub
 
     <Fact>
+    Public Sub NavigationBringsAnOpenWindowToTheFront()
+        TestEnv.Start()
+        Global.CalleTix.My.MySettings.Default.LastUpdate = Now
+        Dim f As New frmMDI
+        f.Show()
+        For Each sHandler As String In {"mnuDB_Click", "mnuUH_Click", "mnuDB_Click"}
+            TestEnv.Raise(f, sHandler, EventArgs.Empty)
+            Application.DoEvents()
+        Next
+        Assert.Same(Global.CalleTix.My.MyProject.Forms.frmSearch, f.ActiveMdiChild)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub StartScreenButtonOpensItsTab()
         TestEnv.Start()
         Dim f As New frmLoad
