@@ -235,6 +235,7 @@ Public Class frmMDI
             If _Diff > _UpdatePeriodDays Then
                 ' The scheduled check runs on a separate thread so loading the form does not wait
                 ' for it.
+                dLastUpdate = newDate
                 Dim thread As New System.Threading.Thread(AddressOf Get_Info_Update)
                 thread.Start()
             End If

@@ -6,7 +6,10 @@ Public Class AppTests
     Public Sub StartRestoresSettingsAndExitKeepsThem()
         TestEnv.Start()
         Global.CalleTix.My.MySettings.Default.LotusOption = "Казань"
-        Global.CalleTix.My.MySettings.Default.LastUpdate = Now
+        ' Weekly checks, the last one ten days ago: this start checks and keeps the date of it.
+        Global.CalleTix.My.MySettings.Default.LastUpdate = Now.AddDays(-10)
+        Global.CalleTix.My.MySettings.Default.UpdatePeriod = 1
+        Global.CalleTix.My.MySettings.Default("UpdateUrl") = "http://127.0.0.1:1/jh.xml"
         Dim f As New frmMDI
         f.Show()
         Application.DoEvents()
@@ -20,6 +23,7 @@ Public Class AppTests
         f.Close()
         Assert.Equal("Сочи", Global.CalleTix.My.MySettings.Default.LotusOption)
         Assert.Equal("sochi-server.example", Global.CalleTix.My.MySettings.Default.LotusServer)
+        Assert.Equal(Today, Global.CalleTix.My.MySettings.Default.LastUpdate.Date)
     End Sub
 
     <Fact>
