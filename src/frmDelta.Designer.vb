@@ -149,7 +149,7 @@
         Me.lblDelta.Location = New System.Drawing.Point(24, 61)
         Me.lblDelta.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.lblDelta.Name = "lblDelta"
-        Me.lblDelta.Size = New System.Drawing.Size(391, 16)
+        Me.lblDelta.Size = New System.Drawing.Size(391, 20)
         Me.lblDelta.TabIndex = 6
         Me.lblDelta.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '

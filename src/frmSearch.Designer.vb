@@ -760,7 +760,7 @@ Partial Class frmSearch
         Me.dgrSearch.AllowUserToDeleteRows = False
         Me.dgrSearch.AllowUserToOrderColumns = True
         Me.dgrSearch.AllowUserToResizeRows = False
-        Me.dgrSearch.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
+        Me.dgrSearch.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
         Me.dgrSearch.BackgroundColor = System.Drawing.SystemColors.Window
         Me.dgrSearch.ColumnHeadersBorderStyle = System.Windows.Forms.DataGridViewHeaderBorderStyle.[Single]
         DataGridViewCellStyle1.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
@@ -793,7 +793,7 @@ Partial Class frmSearch
         DataGridViewCellStyle3.SelectionForeColor = System.Drawing.Color.Black
         Me.dgrSearch.RowsDefaultCellStyle = DataGridViewCellStyle3
         Me.dgrSearch.RowTemplate.Height = 24
-        Me.dgrSearch.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
+        Me.dgrSearch.ScrollBars = System.Windows.Forms.ScrollBars.Both
         Me.dgrSearch.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.dgrSearch.Size = New System.Drawing.Size(719, 153)
         Me.dgrSearch.TabIndex = 2

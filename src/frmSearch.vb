@@ -90,12 +90,13 @@ Public Class frmSearch
                 ' search.
                 dgrSearch.Columns(3).HeaderText = "W (" & dDelta & ")"
 
-                ' Вес (кг)
+                ' Вес (кг). Mono sizes a header-sized column when its mode is set, so the header
+                ' text comes first.
+                dgrSearch.Columns(4).HeaderText = "Вес, кг"
                 dgrSearch.Columns(4).AutoSizeMode = DataGridViewAutoSizeColumnMode.ColumnHeader
                 dgrSearch.Columns(4).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 dgrSearch.Columns(4).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
                 dgrSearch.Columns(4).SortMode = DataGridViewColumnSortMode.Automatic
-                dgrSearch.Columns(4).HeaderText = "Вес, кг"
 
             Catch ex As Exception
                 MsgBox(ex.Message)
@@ -749,12 +750,13 @@ Public Class frmSearch
                 dgrSearch.Columns(3).SortMode = DataGridViewColumnSortMode.Automatic
                 dgrSearch.Columns(3).HeaderText = "W (" & dDelta & ")"
 
-                ' Вес (кг)
+                ' Вес (кг). Mono sizes a header-sized column when its mode is set, so the header
+                ' text comes first.
+                dgrSearch.Columns(4).HeaderText = "Вес, кг"
                 dgrSearch.Columns(4).AutoSizeMode = DataGridViewAutoSizeColumnMode.ColumnHeader
                 dgrSearch.Columns(4).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 dgrSearch.Columns(4).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
                 dgrSearch.Columns(4).SortMode = DataGridViewColumnSortMode.Automatic
-                dgrSearch.Columns(4).HeaderText = "Вес, кг"
 
             Catch ex As Exception
                 MsgBox(ex.Message)

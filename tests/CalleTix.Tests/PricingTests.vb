@@ -47,6 +47,21 @@ Public Class PricingTests
     End Sub
 
     <Fact>
+    Public Sub DeltaDialogShowsTheDeltaTItAccepts()
+        TestEnv.Start()
+        Dim f As New frmDelta
+        f.Show()
+        Assert.True(f.lblDelta.Height >= f.lblDelta.PreferredHeight)
+        f.txtT1.Text = "9a"
+        Assert.EndsWith("ошибка данных!", f.lblDelta.Text)
+        Assert.False(f.OK_Button.Enabled)
+        f.txtT1.Text = "90"
+        f.OK_Button.PerformClick()
+        Assert.Equal(67.5, modCommon.dDelta)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub PowerFollowsDeltaT()
         Dim f As frmMain = MainOn(0)
         f.cmbModel.SelectedItem = "Tempo Wall"

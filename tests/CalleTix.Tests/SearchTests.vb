@@ -40,6 +40,21 @@ Public Class SearchTests
         Assert.False(FindAnyAccessDBCode("NO-SUCH-CODE", uNone))
     End Sub
 
+    <Fact>
+    Public Sub SearchWindowShowsEveryColumnWhole()
+        TestEnv.Start()
+        Dim f As New frmSearch
+        f.Show()
+        Application.DoEvents()
+        f.txtSearch.Text = "TEMW0.0200"
+        TestEnv.Raise(f, "cmdFind_Click", EventArgs.Empty)
+        Dim uColumns = f.dgrSearch.Columns.Cast(Of DataGridViewColumn)()
+        Assert.Equal({"Код", "Наименование", "Цена, €", "W (50)", "Вес, кг"}, uColumns.Select(Function(c) c.HeaderText))
+        Assert.All(uColumns, Sub(c) Assert.True(c.Width >= TextRenderer.MeasureText(c.HeaderText, f.dgrSearch.ColumnHeadersDefaultCellStyle.Font).Width, c.HeaderText))
+        Assert.True(uColumns.Sum(Function(c) c.Width) <= f.dgrSearch.ClientSize.Width)
+        f.Close()
+    End Sub
+
     Private Shared Function Rule(ByVal iType As SearchRules, Optional ByVal sLow As String = "0", Optional ByVal sHigh As String = "0") As Params
         Return New Params With {.iType = iType, .sLowValue = sLow, .sHighValue = sHigh}
     End Function
