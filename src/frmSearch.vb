@@ -851,8 +851,8 @@ Public Class frmSearch
 
     Private Sub cmbSPrice_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbSPrice.SelectedIndexChanged
         Select Case cmbSPrice.SelectedIndex
-            ' sFrom and sIs use only the lower box, sTo only the upper box, and sFromTo and sNot
-            ' use both.
+            ' NotLower and Equal use only the lower box, NotHigher only the upper box, and Between
+            ' and Except use both.
             Case SearchRules.Any
                 Me.txtSPriceFrom.Enabled = False
                 Me.txtSPriceTo.Enabled = False

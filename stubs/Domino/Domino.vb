@@ -72,7 +72,7 @@ Public Class NotesDatabase
         End Get
     End Property
 
-    ' The one view the program uses: the price-list cards sorted by their code (item PartN).
+    ' The one view the program uses: the price-list cards by their code (item PartN).
     Public Function GetView(ByVal viewName As String) As NotesView
         If String.Equals(viewName, "ImportExcelPartN", StringComparison.OrdinalIgnoreCase) Then
             Return New NotesView(Me, "Pricelist", "PartN")
@@ -153,7 +153,7 @@ Public Class NotesDatabase
 
 End Class
 
-' A sorted view of the documents of one form, keyed by one item. Its index is built when the view
+' A view of the documents of one form, keyed by one item. Its index is built when the view
 ' is opened and again by Refresh, as a Notes view index is.
 Public Class NotesView
 
@@ -176,7 +176,6 @@ Public Class NotesView
                 m_Keys.Add(New KeyValuePair(Of String, String)(doc.ItemText(m_KeyItem), doc.NoteID))
             End If
         Next
-        m_Keys.Sort(Function(a, b) String.Compare(a.Key, b.Key, StringComparison.CurrentCultureIgnoreCase))
     End Sub
 
     ' The first document whose key equals the given one, letter case aside (the program asks for an
@@ -308,8 +307,7 @@ Public Class NotesDocument
 
     ' Numbers are kept as Double, everything else as text.
     Private Shared Function ItemValue(ByVal value As Object) As Object
-        If TypeOf value Is Double OrElse TypeOf value Is Single OrElse TypeOf value Is Decimal OrElse
-           TypeOf value Is Integer OrElse TypeOf value Is Long OrElse TypeOf value Is Short OrElse TypeOf value Is Byte Then
+        If TypeOf value Is Double OrElse TypeOf value Is Integer Then
             Return Convert.ToDouble(value)
         End If
         If value Is Nothing Then Return ""

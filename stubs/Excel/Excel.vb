@@ -28,14 +28,11 @@ Public Class Application
             m_Visible = value
             If m_Visible Then
                 ShowWindow()
-            ElseIf m_Window IsNot Nothing Then
-                m_Window.Hide()
             End If
         End Set
     End Property
 
-    ' Shows the window with the first sheet of the last workbook added. Closing the window ends
-    ' the application, as Excel's does.
+    ' Shows the window with the first sheet of the last workbook added.
     Friend Sub ShowWindow()
         If m_Window Is Nothing OrElse m_Window.IsDisposed Then
             m_Window = New Form()
@@ -156,13 +153,6 @@ Public Class Worksheet
         Grid(column - 1, row - 1).Value = value
     End Sub
 
-    Friend Function GetValue(ByVal row As Integer, ByVal column As Integer) As Object
-        If row > Grid.RowCount OrElse column > Grid.ColumnCount Then
-            Return Nothing
-        End If
-        Return Grid(column - 1, row - 1).Value
-    End Function
-
     Private Shared Function ColumnLetters(ByVal column As Integer) As String
         Dim letters As String = ""
         While column > 0
@@ -194,10 +184,7 @@ Public Class Range
     End Property
 
     ' The value of a single cell.
-    Public Property Value As Object
-        Get
-            Return m_Sheet.GetValue(m_Row, m_Column)
-        End Get
+    Public WriteOnly Property Value As Object
         Set(ByVal value As Object)
             m_Sheet.SetValue(m_Row, m_Column, value)
         End Set
@@ -209,13 +196,9 @@ Public Class Range
         End Get
     End Property
 
-    ' Widens or narrows the columns of the range to fit their contents.
+    ' Widens or narrows the columns of the sheet to fit their contents (the program fits them all).
     Public Sub AutoFit()
-        If m_Column = 0 Then
-            m_Sheet.Grid.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
-        Else
-            m_Sheet.Grid.AutoResizeColumn(m_Column - 1, DataGridViewAutoSizeColumnMode.AllCells)
-        End If
+        m_Sheet.Grid.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
     End Sub
 
 End Class

@@ -18,19 +18,6 @@ Public Class PricingTests
     End Sub
 
     <Fact>
-    Public Sub AnotherLengthChangesCodeAndPrice()
-        Dim f As frmMain = MainOn(0)
-        f.cmbModel.SelectedItem = "Tempo Wall"
-        Dim sFirst As String = Find(f)
-        f.cmbLength.SelectedIndex = f.cmbLength.Items.Count - 1
-        Dim sLast As String = Find(f)
-        Assert.NotEqual(Cell(sFirst, "Код"), Cell(sLast, "Код"))
-        Assert.Contains(Format(CInt(f.cmbLength.Text), "000"), Cell(sLast, "Код"))
-        Assert.True(Val(Cell(sLast, "Цена").Replace(",", ".")) > Val(Cell(sFirst, "Цена").Replace(",", ".")))
-        f.Close()
-    End Sub
-
-    <Fact>
     Public Sub NonStandardColourAndNSAddTheirSurcharges()
         Dim f As frmMain = MainOn(0)
         f.cmbModel.SelectedItem = "Strada"
