@@ -1143,10 +1143,10 @@ INSERT INTO Rendario VALUES ('GRIL0.44.8DMN', 'Решетка Rendario', 110, 0,
 INSERT INTO Rendario VALUES ('GRIL0.48.8DMN', 'Решетка Rendario', 130, 0, 7.2, NULL, 4, 0, 100, '48.8');
 INSERT INTO Rendario VALUES ('GRIL0.52.8DMN', 'Решетка Rendario', 100, 0, 4.8, NULL, 4, 0, 100, '52.8');
 INSERT INTO Rendario VALUES ('GRIL0.56.8DMN', 'Решетка Rendario', 120, 0, 6.4, NULL, 4, 0, 100, '56.8');
-INSERT INTO Rendario VALUES ('HEAW0.0010L', 'Дизайн-радиатор Rendario Heatwave', 173619, 607443, 8677.8, 1.28, 2, 1040, 2086, NULL);
-INSERT INTO Rendario VALUES ('HEAW0.0010M', 'Дизайн-радиатор Rendario Heatwave', 84861.3, 296790, 4239.9, 1.28, 2, 729, 1454, NULL);
-INSERT INTO Rendario VALUES ('HEAW0.0010S', 'Дизайн-радиатор Rendario Heatwave', 33549.1, 117198, 1674.3, 1.28, 2, 538, 778, NULL);
-INSERT INTO Rendario VALUES ('HEAW0.001XL', 'Дизайн-радиатор Rendario Heatwave', 293934, 1.02854e+06, 14693.5, 1.28, 2, 1351, 2719, NULL);
+INSERT INTO Rendario VALUES ('HEAW0.0010L', 'Дизайн-радиатор Rendario Heatwave', 1802.88, 6086, 86.9, 1.28, 2, 104, 209, NULL);
+INSERT INTO Rendario VALUES ('HEAW0.0010M', 'Дизайн-радиатор Rendario Heatwave', 910.8, 2964, 42.3, 1.28, 2, 73, 145, NULL);
+INSERT INTO Rendario VALUES ('HEAW0.0010S', 'Дизайн-радиатор Rendario Heatwave', 400.96, 1179, 16.8, 1.28, 2, 54, 78, NULL);
+INSERT INTO Rendario VALUES ('HEAW0.001XL', 'Дизайн-радиатор Rendario Heatwave', 3001.6, 10282, 146.9, 1.28, 2, 135, 272, NULL);
 INSERT INTO Rendario VALUES ('HKNW0.03006006', 'для Rendario Knockonwood', 184, 0, 11.5, NULL, 4, 30, 60, '06');
 INSERT INTO Rendario VALUES ('HKNW0.03006010', 'для Rendario Knockonwood', 130, 0, 7.2, NULL, 4, 30, 60, '10');
 INSERT INTO Rendario VALUES ('HKNW0.03006011', 'для Rendario Knockonwood', 139, 0, 7.9, NULL, 4, 30, 60, '11');
