@@ -397,7 +397,7 @@ Public Class csCanalPlusMetal
             uOut.dPrice = uOut.dPrice + uDBDesc.dFullPrice
             uOut.dWeight = uOut.dWeight + uDBDesc.dWeight
         Else
-            uOut.sDesc = uOut.sDesc & j.ToString & ") 2 разделительные перегородки (" & sDBCode & ") x " & uIn.iLength - 20 & " см: "
+            uOut.sDesc = uOut.sDesc & j.ToString & ") 2 разделительные перегородки (" & sDBCode & ") x " & dPart & " см: "
             uDBDesc.dPrice = uDBDesc.dPrice * 2
             uDBDesc.dFullPrice = uDBDesc.dFullPrice * 2
             uDBDesc.dWeight = uDBDesc.dWeight * 2

@@ -34,6 +34,17 @@ Public Class PricingTests
     End Sub
 
     <Fact>
+    Public Sub CanalPlusMetalFSDescribesThePartitionsItPrices()
+        Dim f As frmMain = MainOn(0)
+        f.cmbModel.SelectedItem = "Canal Plus Metal"
+        f.cmbVersion.SelectedItem = "R 0.58 FS"
+        f.cmbLength.Text = "150"
+        ' The exchanger and partitions are 20 cm shorter than the housing, down to a catalogue step.
+        Assert.Contains("2 разделительные перегородки (55020.020120) x 120 см", Find(f))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub DeltaDialogShowsTheDeltaTItAccepts()
         TestEnv.Start()
         Dim f As New frmDelta
