@@ -161,7 +161,7 @@ Public Class csLineaPlusFS
         sCode = sCode & "/" & uIn.sFeet
 
         'Цвет ножек
-        If uIn.sFeetColor <> Info.sFeetColor(0) Then
+        If uIn.sFeetColor <> Info.sFeetColor(0) AndAlso uIn.sFeetColor <> vbNullString Then
             sCode = sCode & "/" & uIn.sFeetColor
         End If
 
