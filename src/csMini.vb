@@ -439,11 +439,12 @@ Public Class csMiniWall
             End If
             uOut.sDesc = uOut.sDesc + "Длина прибора: " + CStr(uIn.iLength) + ", нестандартная" + vbCrLf
             uOut.sDesc = uOut.sDesc + "Длина прибора, используемая для вычислений (+2 размера): " + CStr(lTT) + vbCrLf
-            ' uIn.iLength keeps the substitute length for the rest of this call. The surcharge
-            ' steps below therefore see lTT and not the requested length.
+            ' uIn.iLength holds the substitute length only while the search code is rebuilt. The
+            ' surcharge steps below see the requested length.
             uIn.iLength = lTT
             ' Rebuilt so that the price lookup uses the substitute length.
             uOut.sBaseCode = Make_Search_Code(uIn)
+            uIn.iLength = tLen
         Else : uOut.sDesc = uOut.sDesc + "Длина прибора: " + CStr(uIn.iLength) + ", стандартная" + vbCrLf
         End If
 
