@@ -129,6 +129,7 @@ Public Class csStradaHE : Inherits csRendario
 
         'Находим этот продукт в Базе Данных
         Dim uDB As modDBs.DBFields = modDBs.FindAccessDBCode(uOut.sBaseCode)
+        If uDB.sName = Nothing Then Return False 'Не получилось найти изделие
         uOut.sBaseName = uDB.sName
         uOut.dBasePrice = uDB.dPrice
         ' The working price starts from dFullPrice. The record's dPrice is kept separately in
