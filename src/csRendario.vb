@@ -446,9 +446,10 @@ Public Class csRendario
             End If
         End If
     End Sub
-    Public Sub Calculate_Low_Final_Steps(ByRef uIn As IN_PRODUCT_DESC, ByRef uOut As OUT_PRODUCT_DESC, ByRef iNum As Integer)
+    Public Function Calculate_Low_Final_Steps(ByRef uIn As IN_PRODUCT_DESC, ByRef uOut As OUT_PRODUCT_DESC, ByRef iNum As Integer) As Boolean
         Dim bResult As Boolean
         bResult = Calculate_20x_30x(uIn, uOut, iNum)
+        If bResult = False Then Return False
         ' The colour surcharge is added before rounding, so it is part of the rounded total.
         ' Rounding is to one decimal, away from zero: 123.45 becomes 123.5 and is printed as
         ' 123.50.
@@ -464,7 +465,8 @@ Public Class csRendario
         If uIn.sVersion <> Nothing AndAlso uIn.sVersion <> RENDARIO_STANDARD Then
             uOut.sName = uOut.sName & Space(1) & uIn.sVersion
         End If
-    End Sub
+        Return True
+    End Function
 
     ''' <summary>
     ''' The search code and article code must be built before the initial steps, which print
@@ -480,7 +482,7 @@ Public Class csRendario
             Case RENDARIO_DES_GROUP
                 Calculate_Design_Final_Steps(uIn, uOut, iNum)
             Case RENDARIO_LOW_GROUP
-                Calculate_Low_Final_Steps(uIn, uOut, iNum)
+                If Calculate_Low_Final_Steps(uIn, uOut, iNum) = False Then Return False
             Case Else
                 Return False
         End Select
