@@ -257,6 +257,7 @@ Public Class csStrada
         ' Если радиатор нестандартной длины то выдать об этом предупреждение
         If Not bStandartLength Then
             sStringCode = Nothing : bGetJHLRes = modDBs.GetJHLCodes("JHL.WALL_DIFF_LEN", sStringCode, dSurcharge)
+            If Not bGetJHLRes Then Return False
             uOut.sWarning = "Обратите внимание, прибор имеет нестандартную длину. При размещении данного заказа необходимо будет доплатить "
             uOut.sWarning = uOut.sWarning & FormatNumber(dSurcharge, 2, TriState.True, TriState.UseDefault, TriState.UseDefault) & " € за каждую партию, одинаковую по длине. Количество приборов в партии не имеет значения."
         End If
