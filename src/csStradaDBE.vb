@@ -222,6 +222,7 @@ Public Class csStradaDBE
         If bStandartLength = False Then
             sDiffCode = Nothing
             bResult = GetJHLCodes("JHL.WALL_DIFF_LEN", sDiffCode, dDiff)
+            If bResult = False Then Return False
             uOut.sWarning = "Обратите внимание, прибор имеет нестандартную длину. При размещении данного заказа необходимо будет доплатить "
             uOut.sWarning = uOut.sWarning & FormatNumber(dDiff, 2, TriState.True) & " € за каждую партию, одинаковую по длине. Количество приборов в партии не имеет значения."
         End If
