@@ -106,8 +106,8 @@ Public Class frmCC
                 sender.Image = imgTABParts(1)
             Case Me.pbxTABDB.Name
                 sender.Image = imgTABDB(1)
-            Case Me.pbxTABClima.Name
-                sender.Image = imgTABUH(1)
+            Case Me.pbxTABUnit.Name
+                sender.Image = imgTABUnit(1)
         End Select
     End Sub
 
@@ -124,7 +124,7 @@ Public Class frmCC
             Case Me.pbxTABDB.Name
                 sender.Image = imgTABDB(0)
             Case Me.pbxTABUnit.Name
-                sender.Image = imgTABUH(0)
+                sender.Image = imgTABUnit(0)
         End Select
     End Sub
 
@@ -337,7 +337,7 @@ Public Class frmCC
             tStr &= "Суммарная мощность всех приборов (отопление): " & FormatNumber(Me.uClima(pNum).Power * Me.uClima(pNum).Count, 0, , , True) & " Вт" & vbNewLine
             tStr &= "Суммарная мощность всех приборов (охлаждение): " & FormatNumber(Me.uClima(pNum).Cooling * Me.uClima(pNum).Count, 0, , , True) & " Вт" & vbNewLine
             tStr &= "Суммарный уровень шума всех приборов: " & TotalNoise & " дБА" & vbNewLine
-            tStr &= "Суммарная стоимость всех приборов: " & FormatNumber(fLine.dFullPrice * Me.uClima(pNum).Count, 2, , , True) & " €" & vbNewLine
+            If fLine.sCode <> vbNullString Then tStr &= "Суммарная стоимость всех приборов: " & FormatNumber(fLine.dFullPrice * Me.uClima(pNum).Count, 2, , , True) & " €" & vbNewLine
             tStr &= "Суммарная потребляемая мощность всех приборов: " & Me.uClima(pNum).Blocks * 3.5 * Me.uClima(pNum).Count & " Вт"
         End If
 
