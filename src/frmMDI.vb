@@ -17,9 +17,10 @@ Public Class frmMDI
             My.Settings.LotusDBFile = sLotusDBFile
             My.Settings.LastUpdate = dLastUpdate
             My.Settings.UpdatePeriod = iUpdatePeriod
-            ' If saving fails, the changed settings are lost without notice.
+            ' If saving fails, the user is told the changed settings were not saved.
             My.Settings.Save()
         Catch ex As Exception
+            MsgBox(ex.Message)
             Exit Sub
         End Try
     End Sub
@@ -208,9 +209,10 @@ Public Class frmMDI
 
         ' Open connection to databases 
         Try
-            ' A failure here is ignored and the connection stays closed.
+            ' A failure here is reported to the user and the connection stays closed.
             connection.Open()
         Catch ConnectionException As Exception
+            MsgBox(ConnectionException.Message)
         End Try
         ' End Open Databases
 
