@@ -32,7 +32,7 @@ Partial Public Class frmMain
         Dim i As Integer
         ' Without frame colours the list stays empty and disabled, so an empty frame colour is
         ' passed on.
-        If Not IsNothing(uRendario(iClassIndex).Info.sFrames(cmbFrame.SelectedIndex).sColors) Then
+        If cmbFrame.SelectedIndex >= 0 AndAlso Not IsNothing(uRendario(iClassIndex).Info.sFrames(cmbFrame.SelectedIndex).sColors) Then
             cmbFrameColor.Enabled = True
             lblFrameColor.Enabled = True
             For i = 0 To UBound(uRendario(iClassIndex).Info.sFrames(cmbFrame.SelectedIndex).sColors)
