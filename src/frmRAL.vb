@@ -52,10 +52,13 @@ Public Class frmRAL
                 Dim z As Integer = RAL_H * (y - 1) + (RAL_O * (y - 1))
                 uGraf.DrawRectangle(RAL_Pen, i, z, RAL_W, RAL_H)
                 uGraf.FillRectangle(uBrush, i + 1, z + 1, RAL_W - 2, RAL_H - 2)
+                uBrush.Dispose()
                 uGraf.DrawString("RAL " & uRal(i_Col_Start).sName, RAL_Font, Brushes.Black, i + 2, z + 2)
                 i_Col_Start += 1
             Next
         Next
+        RAL_Font.Dispose()
+        RAL_Pen.Dispose()
         pbRAL.Image = xBitmap
     End Sub
 
@@ -159,7 +162,7 @@ Public Class frmRAL
         Dim sRal As String = txtRAL.Text
         Try
             sRal = Trim(sRal)
-            If Not System.Text.RegularExpressions.Regex.IsMatch(sRal, "^RAL[0-9A-z]{4,10}", System.Text.RegularExpressions.RegexOptions.Compiled) Then
+            If Not System.Text.RegularExpressions.Regex.IsMatch(sRal, "^RAL[0-9A-Za-z]{4,10}$", System.Text.RegularExpressions.RegexOptions.Compiled) Then
                 MsgBox("Допустимы только значения в формате RALXXXXX, где X - цветовой код в таблице RAL", MsgBoxStyle.Information)
                 Exit Sub
             End If
