@@ -829,7 +829,7 @@ Public Class frmSearch
 
                 Next
 
-                sCSV = Strings.Left(sCSV, Len(sCSV) - 1) ' Отрубаем последний Enter
+                sCSV = Strings.Left(sCSV, Len(sCSV) - Len(vbNewLine)) ' Отрубаем последний Enter
                 If Strings.Right(uFileDialog.FileName, 4) <> ".csv" Then
                     uFileDialog.FileName = uFileDialog.FileName & ".csv"
                 End If
