@@ -623,10 +623,11 @@ Public Class frmUH
         sRec = sRec & "Температурный напор (дельта Т): " & sTemp & " °C" & vbCrLf
         ' The head is rounded to whole degrees before the lookup. With the default inputs (90 +
         ' 70) / 2 - 15 = 65, so dKoef = 1.
-        iDT = Val(sTemp)
+        iDT = CInt(Math.Round(dTepLoss, 2))
         ' This range keeps iDT - 30 within 0..75, the bounds of dDelta.
         If iDT < 30 Or iDT > 105 Then
             MsgBox("Недопустимые величины температур теплоносителя")
+            txtResults.Text = Nothing
             txtTepIn.Focus()
             Exit Sub
         Else
@@ -736,7 +737,7 @@ Public Class frmUH
             txtParams.Text = "Подходящих вариантов не найдено" & vbCrLf & "Попробуйте изменить скорость вращения вентилятора"
         End If
         ' The results text is written only here. An early exit on the water temperature check
-        ' leaves the previous results shown, while the model list has already been cleared above.
+        ' clears the results, as the model list has already been cleared above.
         txtResults.Text = sRec 'Display Results
     End Sub
 
@@ -826,6 +827,7 @@ Public Class frmUH
                         dPrice = Math.Round(dbFound.dFullPrice, 1)
                         sTemp = sTemp & FormatNumber(dPrice, 2, , , TriState.True)
                     Else
+                        dPrice = Double.NaN
                         sTemp = sTemp & "код не найден в базе!"
                     End If
                     sTemp = sTemp & " €" & vbCrLf
@@ -838,16 +840,17 @@ Public Class frmUH
                         dPriceM = Math.Round(dbFound.dFullPrice, 1)
                         sTemp = sTemp & FormatNumber(dPriceM, 2, , , TriState.True)
                     Else
+                        dPriceM = Double.NaN
                         sTemp = sTemp & "код не найден в базе!"
                     End If
                     sTemp = sTemp & " €" & vbCrLf
 
                     'Total Prices
                     dTotal = dPrice * iMult
-                    sParam = FormatNumber(dTotal, 2, , , TriState.True)
+                    If Double.IsNaN(dTotal) Then sParam = "код не найден в базе!" Else sParam = FormatNumber(dTotal, 2, , , TriState.True)
                     sTemp = sTemp & "Общая стоимость всех приборов (стандартная версия - UNIT): " & sParam & " €" & vbCrLf
                     dTotal = dPriceM * iMult
-                    sParam = FormatNumber(dTotal, 2, , , TriState.True)
+                    If Double.IsNaN(dTotal) Then sParam = "код не найден в базе!" Else sParam = FormatNumber(dTotal, 2, , , TriState.True)
                     sTemp = sTemp & "Общая стоимость всех приборов (модулирующая версия - UNIM): " & sParam & " €"
                 Else
                     'options
