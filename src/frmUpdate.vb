@@ -50,6 +50,11 @@ Public Class frmUpdate
 
     Private Sub xCompleted(ByVal sender As Object, ByVal AsyncCompletedEventArgs As Object)
         Try
+            Dim xArgs As System.ComponentModel.AsyncCompletedEventArgs = DirectCast(AsyncCompletedEventArgs, System.ComponentModel.AsyncCompletedEventArgs)
+            If xArgs.Error IsNot Nothing OrElse xArgs.Cancelled Then
+                txtDesc.Text = ERROR_CON
+                Exit Sub
+            End If
             If File.Exists(sFile) Then
                 If FileLen(sFile) > 0 Then
                     Application.Exit()
