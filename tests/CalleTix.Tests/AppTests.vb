@@ -88,6 +88,8 @@ Public Class AppTests
         Assert.Equal("CalleTix", uAbout.LabelProductName.Text)
         Assert.Contains(Application.ProductVersion, uAbout.LabelVersion.Text)
         uAbout.Close()
+        ' Started from a shortcut whose folder is another one.
+        Environment.CurrentDirectory = IO.Path.GetTempPath()
         Dim uHistory As New frmWhatIsNew
         uHistory.Show()
         Assert.StartsWith("CalleTix " & Application.ProductVersion, uHistory.rtbDesc.Text)
