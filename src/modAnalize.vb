@@ -251,18 +251,21 @@ Module modAnalize
                     If uOut.sConnection = Nothing Then uOut.sConnection = "18"
                 Case "MICL", "MICZ"
                     csOut = New csMiniCanal()
+                    If s = "MICZ" AndAlso uOut.sFrame = Nothing Then uOut.sFrame = "ZFR"
                     If uOut.sGrille = Nothing Then uOut.sGrille = "Нет"
                     If uOut.sCorner = Nothing Then uOut.sCorner = "Нет"
-                    ' With an FNC frame, the colour field is the frame colour. The grille colour
+                    ' With an FNC or Z-frame, the colour field is the frame colour. The grille colour
                     ' then comes from the last three characters, but only for SNC, DNC or PNC
-                    ' grilles and only when those characters are numeric. Without FNC, the colour
+                    ' grilles and only when those characters are numeric; a Z-frame code without them
+                    ' keeps the colour field as the grille colour. Without either frame, the colour
                     ' field is the grille colour.
                     If uOut.sColor.Length > 0 Then
-                        If uOut.sFrame = "FNC" Then
+                        If uOut.sFrame = "FNC" Or uOut.sFrame = "ZFR" Then
                             uOut.sFrameColor = uOut.sColor
                             If uOut.sGrille = "SNC" Or uOut.sGrille = "DNC" Or uOut.sGrille = "PNC" Then
                                 uOut.sGrilleColor = Right(sCode, 3)
                                 If IsNumeric(uOut.sGrilleColor) = False Then uOut.sGrilleColor = Nothing
+                                If uOut.sFrame = "ZFR" AndAlso uOut.sGrilleColor = Nothing Then uOut.sGrilleColor = uOut.sColor
                             End If
                         Else : uOut.sGrilleColor = uOut.sColor
                         End If
@@ -388,7 +391,7 @@ Module modAnalize
             uOut.sType = Mid(sCode, 13, 2)
             uOut.sFrame = Mid(sCode, 20, 3)
             uOut.sFrameColor = Mid(sCode, 16, 3)
-            uOut.sGrille = Mid(sCode, 24, 3)
+            uOut.sGrille = Mid(sCode, 20, 3)
             uOut.sGrilleColor = Right(sCode, 3)
             uOut.sCorner = "Нет"
             uOut.sFrame = "ZFR" 'Если код содержит просто ZFR вместо FNC

@@ -71,6 +71,12 @@ Public Class LotusTests
         Assert.Equal(CInt(f.cmbHeight.Text), uIn.iHeight)
         Assert.Equal(CInt(f.cmbLength.Text), uIn.iLength)
         Assert.Equal(f.cmbType.Text, uIn.sType)
+
+        ' A Mini Canal code with the Z-frame and a coloured grille reads back to the same code.
+        sCode = "MICZ0.00907014.202/SNC"
+        Assert.True(Analize_Code(sCode, uIn, oModel))
+        oModel.Initialize()
+        Assert.Equal({sCode, "ZFR"}, {oModel.Make_Code(uIn), uIn.sFrame})
         f.Close()
     End Sub
 
