@@ -27,14 +27,12 @@ Public Class frmUpdate
     End Sub
 
     Private Sub frmUpdate_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim iCurVer As Integer
         If xUpdate.sLink = Nothing Or xUpdate.sLoader = Nothing Or xUpdate.sDesc = Nothing Then
             lblTitle.Text = "Обновления недоступны!"
             txtDesc.Text = "В процессе обновления произошла ошибка!. " & xUpdate.sError
             cmdUpdate.Enabled = False
         Else
-            iCurVer = CInt(Application.ProductVersion.Replace(".", ""))
-            If iCurVer < xUpdate.iVersion Then
+            If xUpdate.sVersion <> Nothing AndAlso New Version(Application.ProductVersion) < New Version(xUpdate.sVersion.Trim()) Then
                 lblTitle.Text = "Доступно обновление для " & Application.ProductName & "!"
                 txtDesc.Text = xUpdate.sDesc
                 cmdUpdate.Enabled = True

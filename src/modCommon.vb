@@ -23,6 +23,7 @@ Module modCommon
     ''' </summary>
     Structure csUpdate
         Dim iVersion As Integer
+        Dim sVersion As String
         Dim sLoader As String
         Dim sLink As String
         Dim sDesc As String
@@ -70,6 +71,7 @@ Module modCommon
                     Select Case xtr.Name
                         Case "version"
                             xtr.Read()
+                            xUpdate.sVersion = xtr.Value
                             xUpdate.iVersion = xtr.Value.Replace(".", "")
                         Case "loader"
                             xtr.Read()
@@ -92,8 +94,8 @@ Module modCommon
         End Try
 
         Try
-            Dim ver As Integer = CInt(System.Windows.Forms.Application.ProductVersion.Replace(".", ""))
-            If ver < xUpdate.iVersion Then
+            Dim ver As New Version(System.Windows.Forms.Application.ProductVersion)
+            If xUpdate.sVersion <> Nothing AndAlso ver < New Version(xUpdate.sVersion.Trim()) Then
                 bMode = True
             End If
         Catch exp As Exception
