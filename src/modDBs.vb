@@ -58,7 +58,7 @@ Friend Module modDBs
         Dim command As New OleDbCommand(sSQL, connection)
         command.Parameters.AddWithValue("@Code", If(sCode, ""))
 
-        Dim dataReader As OleDbDataReader
+        Dim dataReader As OleDbDataReader = Nothing
         Try
             dataReader = command.ExecuteReader
             If dataReader.Read Then
@@ -67,11 +67,13 @@ Friend Module modDBs
             Else
                 sName = Nothing
                 dPrice = 0
+                dataReader.Close()
                 Return False
             End If
             dataReader.Close()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+            If dataReader IsNot Nothing Then dataReader.Close()
             Return False
         End Try
         Return True
@@ -209,7 +211,7 @@ Friend Module modDBs
             command.Parameters.AddWithValue("@Model", sModel)
         End If
         If sPattern <> Nothing Then
-            If sSerie <> Nothing Then
+            If sSerie <> Nothing OrElse sModel <> Nothing Then
                 sSQL &= " AND (Pattern = ?)"
             Else
                 sSQL &= " WHERE (Pattern = ?)"
@@ -237,16 +239,23 @@ Friend Module modDBs
         End Select
         Dim sSearchPrefixes() As String = Nothing
         Dim i As Integer = 0
-        If Not dataReader.HasRows Then Return False
+        If Not dataReader.HasRows Then
+            dataReader.Close()
+            Return False
+        End If
         While dataReader.Read
             Try
                 sSearchPrefix = dataReader.Item(0).ToString
                 sSearchSuffix = dataReader.Item(1).ToString
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+                dataReader.Close()
                 Return False
             End Try
-            If sSearchPrefix = Nothing Then Return False
+            If sSearchPrefix = Nothing Then
+                dataReader.Close()
+                Return False
+            End If
             sSearchPrefix &= sColor
             ReDim Preserve sSearchPrefixes(i)
             sSearchPrefixes(i) = sSearchPrefix & "%"
@@ -311,17 +320,17 @@ Friend Module modDBs
             'BUILDING SEARCHING QUERY: T
             Select Case uT.iType
                 Case SearchRules.NotLower
-                    sSQL &= " AND T >= '" & uT.sLowValue & "'"
+                    sSQL &= " AND T >= '" & Replace(uT.sLowValue, "'", "''") & "'"
                 Case SearchRules.NotHigher
-                    sSQL &= " AND T <= '" & uT.sHighValue & "'"
+                    sSQL &= " AND T <= '" & Replace(uT.sHighValue, "'", "''") & "'"
                 Case SearchRules.Between
-                    sSQL &= " AND (T BETWEEN '" & uT.sLowValue & _
-                                "' AND '" & uT.sHighValue & "')"
+                    sSQL &= " AND (T BETWEEN '" & Replace(uT.sLowValue, "'", "''") & _
+                                "' AND '" & Replace(uT.sHighValue, "'", "''") & "')"
                 Case SearchRules.Except
-                    sSQL &= " AND NOT (T BETWEEN '" & uT.sLowValue & _
-                            "' AND '" & uT.sHighValue & "')"
+                    sSQL &= " AND NOT (T BETWEEN '" & Replace(uT.sLowValue, "'", "''") & _
+                            "' AND '" & Replace(uT.sHighValue, "'", "''") & "')"
                 Case SearchRules.Equal
-                    sSQL &= " AND T = '" & uT.sLowValue & "'"
+                    sSQL &= " AND T = '" & Replace(uT.sLowValue, "'", "''") & "'"
             End Select
 
             'BUILDING SEARCHING QUERY: P
@@ -463,6 +472,7 @@ Friend Module modDBs
                 dPower = 0 : dBox = 0 : dWeight = 0
                 dNValue = 0 : iType = 0 : dFactor = 0
                 dFullBox = 0
+                dataReader.Close()
                 Exit Function
             End Try
             Try
@@ -545,7 +555,10 @@ Friend Module modDBs
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
             Return False
         End Try
-        If Not dataReader.HasRows Then Return False
+        If Not dataReader.HasRows Then
+            dataReader.Close()
+            Return False
+        End If
         While dataReader.Read
             If Not IsDBNull(dataReader.Item(0)) Then
                 sName = dataReader.Item(0).ToString
