@@ -199,6 +199,7 @@ Module modLotus
         Dim uLotusItem As Domino.NotesItem
 
         Dim i As Integer, j As Integer
+        Dim sNewPrev As String = sNewDocs, sUpdatedPrev As String = sUpdatedDocs
 
         Try
             If vArray.sDocID = Nothing Then
@@ -283,6 +284,8 @@ Module modLotus
             Else
                 lUpdatedDocs -= j
                 lNewDocs -= i
+                sNewDocs = sNewPrev
+                sUpdatedDocs = sUpdatedPrev
                 Return False
             End If
 
@@ -290,6 +293,8 @@ Module modLotus
             MsgBox(ex.Message)
             lUpdatedDocs -= j
             lNewDocs -= i
+            sNewDocs = sNewPrev
+            sUpdatedDocs = sUpdatedPrev
             Return False
         End Try
 
@@ -596,6 +601,7 @@ Module modLotus
                 sFile = JHL_INI_PATH
             End If
 
+            File.Delete(sFile)
             FileOpen(intFile, sFile, OpenMode.Binary)
             FilePut(intFile, myData_CT)
             FileClose(intFile)
