@@ -271,6 +271,7 @@ Public Class csLineaPlus
             Dim buff As Double
             Dim bFound As Boolean
             bFound = GetJHLCodes("JHL.WALL_DIFF_LEN", str, buff)
+            If Not bFound Then Return False
 
             uOut.sWarning = "Обратите внимание, прибор имеет нестандартную длину. При размещении данного заказа необходимо будет доплатить "
             ' The fee prints with two decimals and a leading zero; for example, 45 shows as 45.00,

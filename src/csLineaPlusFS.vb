@@ -361,6 +361,7 @@ Public Class csLineaPlusFS
         If Not bStandartLength Then
             'Добавляем информацию по доплате для нестанадртной длины
             bFound = modDBs.GetJHLCodes("JHL.WALL_DIFF_LEN", sCodeWarning, dSurcharge)
+            If Not bFound Then Return False
             uOut.sWarning = "Обратите внимание, прибор имеет нестандартную длину. При размещении данного заказа необходимо будет доплатить "
             uOut.sWarning = uOut.sWarning & FormatNumber(dSurcharge, 2, TriState.True) & " € за каждую партию, одинаковую по длине. Количество приборов в партии не имеет значения."
         End If
