@@ -162,29 +162,29 @@ Public Class csKnockonwoodCasing
         uOut.sDesc = uOut.sDesc + "Тип прибора: " + uIn.sType + "" + vbNewLine
         uOut.sDesc = uOut.sDesc + "Высота прибора: " + CStr(uIn.iHeight) + vbNewLine
 
-        Dim bIsStandaind As Boolean = Is_Length_Standart(uIn.iHeight, uIn.iLength)
+        Dim bStandartLength As Boolean = Is_Length_Standart(uIn.iHeight, uIn.iLength)
 
         'бэкап исходной длины (она может потребоваться)
         Dim iBackupLength As Integer = uIn.iLength
-        Dim iOrigBackupLength As Integer
+        Dim iCalcLength As Integer
 
         ' Non-standard lengths are priced from a standard one. From 60 to 220, the shortest and
         ' longest listed for heights 30 and 55 in Initialize, Find_Max_Closer_Length supplies that
         ' length; outside this range the function returns False.
-        If bIsStandaind = False Then
+        If bStandartLength = False Then
             '/////  НЕТ НА СКЛАДЕ - ДЕЛАЕМ ПОДМЕНУ ДЛИНЫ, А ПОЗЫ ДЕЛАЕМ РАНЬШЕ
             'проверяем является ли заданная длина нестандартной
             If iBackupLength >= 60 AndAlso iBackupLength <= 220 Then
                 Select Case uIn.iHeight
                     Case 30, 55
                         '/////////////////////////////////////
-                        iOrigBackupLength = Find_Max_Closer_Length(uIn.iHeight, iBackupLength)
+                        iCalcLength = Find_Max_Closer_Length(uIn.iHeight, iBackupLength)
                     Case 80
                         ' Height 80 only has lengths 60 to 120, so a longer casing at this height
                         ' is rejected.
                         If iBackupLength >= 60 AndAlso iBackupLength <= 120 Then
                             '/////////////////////////////////////
-                            iOrigBackupLength = Find_Max_Closer_Length(uIn.iHeight, iBackupLength)
+                            iCalcLength = Find_Max_Closer_Length(uIn.iHeight, iBackupLength)
                         Else
                             Exit Function
                         End If
@@ -197,11 +197,11 @@ Public Class csKnockonwoodCasing
 
             'добавляем строки вывода оригинальной длины
             uOut.sDesc = uOut.sDesc + "Длина кожуха: " + CStr(uIn.iLength) + ", нестандартная" + vbNewLine
-            uOut.sDesc = uOut.sDesc + "Длина кожуха, используемая для вычислений: " + CStr(iOrigBackupLength) + vbNewLine
+            uOut.sDesc = uOut.sDesc + "Длина кожуха, используемая для вычислений: " + CStr(iCalcLength) + vbNewLine
 
             ' The substituted length stays in uIn only until the search code is built; the
             ' requested length is put back right after that.
-            uIn.iLength = iOrigBackupLength
+            uIn.iLength = iCalcLength
         Else
             uOut.sDesc = uOut.sDesc + "Длина кожуха: " + CStr(uIn.iLength) + ", стандартная" + vbNewLine
         End If
@@ -249,7 +249,7 @@ Public Class csKnockonwoodCasing
 
         '////////////////  ДОПИСЫВАЕМ В ОПИСАНИЕ  /////////////////////////////////
         'если длина нестандарт - нужно об этом написать
-        If bIsStandaind = False Then uOut.sDesc = uOut.sDesc + vbNewLine + "Обратите внимание, кожух имеет нестандартную длину. При размещении данного заказа необходимо будет доплатить 430.00 € за каждую партию, одинаковую по длине. Количество кожухов в партии не имеет значения." + vbNewLine + vbNewLine
+        If bStandartLength = False Then uOut.sDesc = uOut.sDesc + vbNewLine + "Обратите внимание, кожух имеет нестандартную длину. При размещении данного заказа необходимо будет доплатить 430.00 € за каждую партию, одинаковую по длине. Количество кожухов в партии не имеет значения." + vbNewLine + vbNewLine
         ' dPrice is the database full price as it stands. The 430.00 € surcharge note above
         ' changes only the text, not dPrice.
         uOut.sDesc = uOut.sDesc + CALC_SOURCE_PRICE + Format(dbtmpFields.dFullPrice, RENDARIO_ROUND) + " €." + vbNewLine

@@ -173,29 +173,29 @@ Public Class csLineaPlusCasing
         uOut.sDesc = uOut.sDesc + "Тип прибора: " + uIn.sType + "" + vbNewLine
         uOut.sDesc = uOut.sDesc + "Высота прибора: " + CStr(uIn.iHeight) + vbNewLine
 
-        Dim bIsStandaind As Boolean = Is_Length_Standart(uIn.iHeight, uIn.iLength)
+        Dim bStandartLength As Boolean = Is_Length_Standart(uIn.iHeight, uIn.iLength)
 
         'бэкап исходной длины (она может потребоваться)
         Dim iBackupLength As Integer = uIn.iLength
-        Dim iOrigBackupLength As Integer
+        Dim iCalcLength As Integer
 
         ' Non-standard lengths from 50 to 280 (the first and last for heights 20 to 65) are priced
         ' from the length Find_Max_Closer_Length returns. Outside that range the function returns
         ' False.
-        If bIsStandaind = False Then
+        If bStandartLength = False Then
             '/////  НЕТ НА СКЛАДЕ - ДЕЛАЕМ ПОДМЕНУ ДЛИНЫ, А ПОЗЫ ДЕЛАЕМ РАНЬШЕ
             'проверяем является ли заданная длина нестандартной
             If iBackupLength >= 50 AndAlso iBackupLength <= 280 Then
                 Select Case uIn.iHeight
                     Case 20, 35, 50, 65
                         '/////////////////////////////////////
-                        iOrigBackupLength = Find_Max_Closer_Length(uIn.iHeight, iBackupLength)
+                        iCalcLength = Find_Max_Closer_Length(uIn.iHeight, iBackupLength)
                     Case 95
                         ' Height 95 only has lengths 60 to 140, so longer or shorter casings at
                         ' this height are rejected.
                         If iBackupLength >= 60 AndAlso iBackupLength <= 140 Then
                             '/////////////////////////////////////
-                            iOrigBackupLength = Find_Max_Closer_Length(uIn.iHeight, iBackupLength)
+                            iCalcLength = Find_Max_Closer_Length(uIn.iHeight, iBackupLength)
                         Else
                             Exit Function
                         End If
@@ -208,12 +208,12 @@ Public Class csLineaPlusCasing
 
             'добавляем строки вывода оригинальной длины
             uOut.sDesc = uOut.sDesc + "Длина кожуха: " + CStr(uIn.iLength) + ", нестандартная" + vbNewLine
-            uOut.sDesc = uOut.sDesc + "Длина кожуха, используемая для вычислений: " + CStr(iOrigBackupLength) + vbNewLine
+            uOut.sDesc = uOut.sDesc + "Длина кожуха, используемая для вычислений: " + CStr(iCalcLength) + vbNewLine
 
             ' The substituted length stays in uIn only until the search code is built. The
             ' requested length is restored right after, so Calculate_20x_30x later receives the
             ' input length.
-            uIn.iLength = iOrigBackupLength
+            uIn.iLength = iCalcLength
         Else
             uOut.sDesc = uOut.sDesc + "Длина кожуха: " + CStr(uIn.iLength) + ", стандартная" + vbNewLine
         End If
@@ -259,7 +259,7 @@ Public Class csLineaPlusCasing
 
         '////////////////  ДОПИСЫВАЕМ В ОПИСАНИЕ  /////////////////////////////////
         'если длина нестандарт - нужно об этом написать
-        If bIsStandaind = False Then uOut.sDesc = uOut.sDesc + vbNewLine + "Обратите внимание, кожух имеет нестандартную длину. При размещении данного заказа необходимо будет доплатить 430.00 € за каждую партию, одинаковую по длине. Количество кожухов в партии не имеет значения." + vbNewLine + vbNewLine
+        If bStandartLength = False Then uOut.sDesc = uOut.sDesc + vbNewLine + "Обратите внимание, кожух имеет нестандартную длину. При размещении данного заказа необходимо будет доплатить 430.00 € за каждую партию, одинаковую по длине. Количество кожухов в партии не имеет значения." + vbNewLine + vbNewLine
         ' dPrice is the database full price here. The surcharge note above changes only the text.
         uOut.sDesc = uOut.sDesc + CALC_SOURCE_PRICE + Format(dbtmpFields.dFullPrice, RENDARIO_ROUND) + " €." + vbNewLine
 
@@ -285,7 +285,7 @@ Public Class csLineaPlusCasing
         '//////////////////////////////////////////////////////////////////////////
 
         '////////////  СОХРАНЯЕМ ПОЛНОЕ ИМЯ ИЗДЕЛИЯ В ВЫХОДНОЙ СТРУКТУРЕ  /////////
-        If bIsStandaind = True Then
+        If bStandartLength = True Then
             ' A non-standard length also shows in the product name, not only in the description.
             uOut.sName = Info.sFullName
         Else

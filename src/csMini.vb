@@ -254,15 +254,15 @@ Public Class csMiniFS
         uOut.sDesc = uOut.sDesc + CALC_SOURCE_PRICE + Format(uDBData.dFullPrice, RENDARIO_ROUND) + " €." + vbCrLf
         ' Description step counter. The source price line comes first, so the surcharge steps
         ' start at 2. The counter's value after those steps numbers the rounding line.
-        Dim delp As Integer = 2
+        Dim iStep As Integer = 2
         ' The steps run in a fixed order, and any step returning False aborts with no rounding.
-        If Not Calculate_20x_30x(uIn, uOut, delp) Then Return False
-        If Not Calculate_20x_30x_Feets(uIn, uOut, delp) Then Return False
-        If Not Calculate_NS(uIn, uOut, delp) Then Return False
+        If Not Calculate_20x_30x(uIn, uOut, iStep) Then Return False
+        If Not Calculate_20x_30x_Feets(uIn, uOut, iStep) Then Return False
+        If Not Calculate_NS(uIn, uOut, iStep) Then Return False
         ' Rounds to tenths with midpoints away from zero: 12.25 becomes 12.3, where banker's
         ' rounding would give 12.2.
         uOut.dPrice = Math.Round(uOut.dPrice, 1, MidpointRounding.AwayFromZero)
-        uOut.sDesc += delp.ToString() + ") Округление до десятых." + vbCrLf
+        uOut.sDesc += iStep.ToString() + ") Округление до десятых." + vbCrLf
         uOut.sDesc += CALC_LINE
         uOut.sDesc += CALC_TOTAL + Format(uOut.dPrice, RENDARIO_ROUND) + CALC_EURO
         ' The name is marked non-standard for a non-standard length or an NS heat exchanger. A
@@ -471,12 +471,12 @@ Public Class csMiniWall
         uOut.sDesc = uOut.sDesc + CALC_SOURCE_PRICE + Format(uDBData.dFullPrice, RENDARIO_ROUND) + " €." + vbCrLf
         ' Description step counter. The source price line comes first, so the surcharge steps
         ' start at 2.
-        Dim delp As Integer = 2
-        If Not Calculate_20x_30x(uIn, uOut, delp) Then Return False
-        If Not Calculate_NS(uIn, uOut, delp) Then Return False
+        Dim iStep As Integer = 2
+        If Not Calculate_20x_30x(uIn, uOut, iStep) Then Return False
+        If Not Calculate_NS(uIn, uOut, iStep) Then Return False
         ' Rounds to tenths with midpoints away from zero: 12.25 becomes 12.3.
         uOut.dPrice = Math.Round(uOut.dPrice, 1, MidpointRounding.AwayFromZero)
-        uOut.sDesc += delp.ToString() + ") Округление до десятых." + vbCrLf
+        uOut.sDesc += iStep.ToString() + ") Округление до десятых." + vbCrLf
         uOut.sDesc += CALC_LINE
         uOut.sDesc += CALC_TOTAL + Format(uOut.dPrice, RENDARIO_ROUND) + CALC_EURO
         ' Only a non-standard length or an NS heat exchanger marks the name as non-standard.

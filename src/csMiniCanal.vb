@@ -387,7 +387,7 @@ Public Class csMiniCanal
 
         uOut.sBaseCode = Make_Search_Code(uIn)
         ' The caller's original length is restored here, after the search code was built from the
-        ' table length. Step 475 therefore deducts the frame for the real length: a 175 cm unit
+        ' table length. The frame deduction below therefore uses the real length: a 175 cm unit
         ' priced from a 190 cm entry loses 1.75 frame units, not 1.9.
         uIn.iLength = iTempLength
 

@@ -85,22 +85,22 @@ Public Class csTempoWallCasing
     ''' "/CL".
     ''' </summary>
     Public Overrides Function Make_Code(ByVal uIn As IN_PRODUCT_DESC) As String
-        Dim sTing As String
+        Dim sCode As String
 
-        sTing = Me.Info.sPrefix & "0"
-        sTing = sTing & "." & Format$(uIn.iHeight, RENDARIO_000)
-        sTing = sTing & Format$(uIn.iLength, RENDARIO_000)
+        sCode = Me.Info.sPrefix & "0"
+        sCode = sCode & "." & Format$(uIn.iHeight, RENDARIO_000)
+        sCode = sCode & Format$(uIn.iLength, RENDARIO_000)
 
         ' Only the first two characters of the type go into the code, so "15/16" becomes "15".
-        sTing = sTing & Left$(uIn.sType, 2)
-        sTing = sTing & "." & uIn.sColor
+        sCode = sCode & Left$(uIn.sType, 2)
+        sCode = sCode & "." & uIn.sColor
 
         Select Case uIn.sVersion
             Case "OP", "CL"
-                sTing = sTing & "/" & uIn.sVersion
+                sCode = sCode & "/" & uIn.sVersion
         End Select
 
-        Make_Code = sTing
+        Make_Code = sCode
     End Function
 
     ''' <summary>
@@ -108,15 +108,15 @@ Public Class csTempoWallCasing
     ''' looks up the same database row.
     ''' </summary>
     Public Overrides Function Make_Search_Code(ByVal uIn As IN_PRODUCT_DESC) As String
-        Dim sTing As String
+        Dim sCode As String
 
-        sTing = Me.Info.sPrefix & "0"
-        sTing = sTing & "." & Format$(uIn.iHeight, RENDARIO_000)
-        sTing = sTing & Format$(uIn.iLength, RENDARIO_000)
+        sCode = Me.Info.sPrefix & "0"
+        sCode = sCode & "." & Format$(uIn.iHeight, RENDARIO_000)
+        sCode = sCode & Format$(uIn.iLength, RENDARIO_000)
 
-        sTing = sTing & Left$(uIn.sType, 2)
+        sCode = sCode & Left$(uIn.sType, 2)
 
-        Make_Search_Code = sTing
+        Make_Search_Code = sCode
     End Function
 
     ''' <summary>

@@ -108,20 +108,20 @@ Public Class csTempoWallHE
     End Sub
 
     Public Overrides Function Make_Code(ByVal uIn As IN_PRODUCT_DESC) As String
-        Dim sTing As String
+        Dim sCode As String
 
-        sTing = Me.Info.sPrefix
+        sCode = Me.Info.sPrefix
 
-        sTing = sTing & Format$(uIn.iHeight, RENDARIO_000)
-        sTing = sTing & Format$(uIn.iLength, RENDARIO_000)
+        sCode = sCode & Format$(uIn.iHeight, RENDARIO_000)
+        sCode = sCode & Format$(uIn.iLength, RENDARIO_000)
 
         ' The full type goes in unshortened, and pass-through adds "/NS".
-        sTing = sTing & uIn.sType
+        sCode = sCode & uIn.sType
         If uIn.bNS = True Then
-            sTing = sTing & "/NS"
+            sCode = sCode & "/NS"
         End If
 
-        Make_Code = sTing
+        Make_Code = sCode
     End Function
 
     ''' <summary>
@@ -129,16 +129,16 @@ Public Class csTempoWallHE
     ''' Calculate_NS accounts for the difference.
     ''' </summary>
     Public Overrides Function Make_Search_Code(ByVal uIn As IN_PRODUCT_DESC) As String
-        Dim sTing As String
+        Dim sCode As String
 
-        sTing = Me.Info.sPrefix
+        sCode = Me.Info.sPrefix
 
-        sTing = sTing & Format$(uIn.iHeight, RENDARIO_000)
-        sTing = sTing & Format$(uIn.iLength, RENDARIO_000)
+        sCode = sCode & Format$(uIn.iHeight, RENDARIO_000)
+        sCode = sCode & Format$(uIn.iLength, RENDARIO_000)
 
-        sTing = sTing & uIn.sType
+        sCode = sCode & uIn.sType
 
-        Make_Search_Code = sTing
+        Make_Search_Code = sCode
     End Function
 
     ''' <summary>

@@ -229,10 +229,10 @@ Public Class csZFrame
                 ' PNC is priced per started 50 cm piece, at half the per-100 cm price. For
                 ' example, length 120 gives 118.8 / 50 = 2.376, rounded up to 3 pieces. Weight
                 ' stays linear.
-                Dim dGrPrice As Double = (uIn.iLength - 1.2) / 50
-                dGrPrice = Math.Ceiling(dGrPrice)
-                dPrice = dGrPrice * (uDBFields.dPrice / 2)
-                dFPrice = dGrPrice * (uDBFields.dFullPrice / 2)
+                Dim dGrillePieces As Double = (uIn.iLength - 1.2) / 50
+                dGrillePieces = Math.Ceiling(dGrillePieces)
+                dPrice = dGrillePieces * (uDBFields.dPrice / 2)
+                dFPrice = dGrillePieces * (uDBFields.dFullPrice / 2)
                 dWeight = (uDBFields.dWeight * (uIn.iLength - 1.2)) / 100
             End If
 

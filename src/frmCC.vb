@@ -143,7 +143,7 @@ Public Class frmCC
         Dim MR As Double
         Dim j As Integer
         Dim k As Integer
-        Dim Ndels As Integer
+        Dim iCriteria As Integer
         Dim PowerPerBlock As Double
         Dim CoolingPerBlock As Double
         Dim Noise As Double
@@ -186,13 +186,13 @@ Public Class frmCC
         MaxISpeed = Val(cmbISpeed.SelectedItem.ToString) / 100 * 2300
         Nh = Val(txtNoise.Text)
         ' целевая функция (Y)
-        Ndels = 0
+        iCriteria = 0
         ' The bits are 1 = heating, 2 = cooling, 4 = noise, 8 = fan speed. If nothing is checked,
-        ' Ndels is 0, no case matches, and the list stays empty.
-        If cbxH.Checked Then Ndels += 1 ' Оборогрев
-        If cbxC.Checked Then Ndels += 2 ' Охлаждение
-        If cbxNoise.Checked Then Ndels += 4 ' Шум
-        If cbxSpeed.Checked Then Ndels += 8 ' Мощность вент-ра
+        ' iCriteria is 0, no case matches, and the list stays empty.
+        If cbxH.Checked Then iCriteria += 1 ' Оборогрев
+        If cbxC.Checked Then iCriteria += 2 ' Охлаждение
+        If cbxNoise.Checked Then iCriteria += 4 ' Шум
+        If cbxSpeed.Checked Then iCriteria += 8 ' Мощность вент-ра
 
         IsGood = False
         For c = 1 To 100
@@ -217,7 +217,7 @@ Public Class frmCC
                             Noise = Noise + 6
                     End Select
                     IsGood = False
-                    Select Case Ndels
+                    Select Case iCriteria
                         Case 1 ' Оборогрев
                             If PowerPerBlock >= PH Then IsGood = True
                         Case 2 ' Охлаждение
@@ -357,7 +357,7 @@ Public Class frmCC
         Me.txtHRoom.Enabled = bValue
         Me.pbxSun.Enabled = bValue
         ' If both heating and cooling are off, noise and speed are unchecked and disabled. Through
-        ' the UI, this keeps Ndels from holding only the noise or speed bits.
+        ' the UI, this keeps iCriteria from holding only the noise or speed bits.
         If Not Me.cbxC.Checked AndAlso Not Me.cbxH.Checked Then
             Me.cbxNoise.Checked = False
             Me.cbxSpeed.Checked = False

@@ -67,7 +67,7 @@ Partial Public Class frmMain
         pbxRight.Image = imgArrowR(0)
 
         'Empty Bitmap
-        imgEmtpy = My.Resources.Empty
+        imgEmpty = My.Resources.Empty
 
         GetSystemDivider()
         ' Joining a Double with & formats it using the current culture, so the decimal separator

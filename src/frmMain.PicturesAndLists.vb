@@ -104,7 +104,7 @@ Partial Public Class frmMain
             iPixIndex -= 1
 
         Else
-            pbxPhoto.Image = imgEmtpy
+            pbxPhoto.Image = imgEmpty
             ' A non-empty Tag marks the placeholder, so clicking it does not open the viewer.
             pbxPhoto.Tag = vbNewLine
             pbxPhoto.Cursor = Cursors.Default

@@ -38,7 +38,7 @@ Partial Public Class frmMain
     Private imgTABClima(1) As Image
     Private imgArrowL(2) As Image
     Private imgArrowR(2) As Image
-    Private imgEmtpy As Image                                                      ' Пустая картинка
+    Private imgEmpty As Image                                                      ' Пустая картинка
     Private iPixIndex As Integer                                                   ' Права и левая стрелки
     Private Const NO_INFO As String = "Нажмите 'Поиск' для формирования информации"     ' Константа для вывода в НТМЛ
 #End Region

@@ -46,9 +46,9 @@ Public Class frmUpdate
         txtDesc.SelectionLength = 0
     End Sub
 
-    Private Sub xCompleted(ByVal sender As Object, ByVal AsyncCompletedEventArgs As Object)
+    Private Sub xCompleted(ByVal sender As Object, ByVal e As Object)
         Try
-            Dim xArgs As System.ComponentModel.AsyncCompletedEventArgs = DirectCast(AsyncCompletedEventArgs, System.ComponentModel.AsyncCompletedEventArgs)
+            Dim xArgs As System.ComponentModel.AsyncCompletedEventArgs = DirectCast(e, System.ComponentModel.AsyncCompletedEventArgs)
             If xArgs.Error IsNot Nothing OrElse xArgs.Cancelled Then
                 txtDesc.Text = ERROR_CON
                 Exit Sub

@@ -769,14 +769,14 @@ Module modAnalize
                 Case Else : Return False
             End Select
 
-            Dim sols() As String
-            sols = {"/L", "/R", "/FL/TPB", "/FR/TPB", "/WL/TPB", "/WR/TPB", "/FL/TPS", "/FR/TPS", "/WL/TPS", "/WR/TPS", _
+            Dim sSuffixes() As String
+            sSuffixes = {"/L", "/R", "/FL/TPB", "/FR/TPB", "/WL/TPB", "/WR/TPB", "/FL/TPS", "/FR/TPS", "/WL/TPS", "/WR/TPS", _
                     "/FL/TPO", "/FR/TPO", "/WL/TPO", "/WR/TPO", "/WL/TIB", "/WR/TIB"}
             ' The first listed connection found in the code wins. It is stored without the leading
             ' slash, for example "/FL/TPB" becomes "FL/TPB".
-            For Each sol As String In sols
-                If sCode.Contains(sol) = True Then
-                    uOut.sConnection = Right(sol, sol.Length - 1)
+            For Each sSuffix As String In sSuffixes
+                If sCode.Contains(sSuffix) = True Then
+                    uOut.sConnection = Right(sSuffix, sSuffix.Length - 1)
                     Exit For
                 End If
             Next
@@ -802,13 +802,13 @@ Module modAnalize
         ElseIf Left$(sCode, 4) = "MOOW" Then
             uOut.iHeight = CInt(Mid(sCode, 7, 3))
             uOut.iLength = CInt(Mid(sCode, 10, 3))
-            Dim sols() As String
-            sols = {"RAL9016", "RAL9005", "RAL330-4", "RAL140-M", "RAL260-M"}
+            Dim sRals() As String
+            sRals = {"RAL9016", "RAL9005", "RAL330-4", "RAL140-M", "RAL260-M"}
             ' The first listed RAL colour contained in the code is used. If none is found, the
             ' colour stays unset, but the code is still accepted.
-            For Each sol As String In sols
-                If sCode.Contains(sol) = True Then
-                    uOut.sColor = sol
+            For Each sRal As String In sRals
+                If sCode.Contains(sRal) = True Then
+                    uOut.sColor = sRal
                     Exit For
                 End If
             Next

@@ -181,7 +181,7 @@ Public Class csTempoFS
         ' Ищем базовую модель
         ' Определяем находиться ли цвет среди белого или серого цвета
         Dim bStandardLength As Boolean
-        Dim iCurLength, iMaxLength, iShelve, iDevide As Integer
+        Dim iCurLength, iMaxLength, iStep, iFeetCount As Integer
 
         ' Сохраняем сгенерированный в бинарный код прибора
         uOut.sCode = Make_Code(uIn)
@@ -280,7 +280,7 @@ Public Class csTempoFS
         End With
 
         ' Определяем увеличение цены из-за различий типа подключения
-        iShelve = 2
+        iStep = 2
         Dim sCalcCode As String = Nothing
         ' Connections 30 and 60 are offered in Initialize only for heights 30, 40 and 50; height
         ' 20 has only the standard connection.
@@ -302,24 +302,24 @@ Public Class csTempoFS
                     uOut.dWeight += .dWeight
                 End If
                 ' Заполняем описание
-                uOut.sDesc &= iShelve.ToString & ") " & "Доплата за верхнее подключение. Код: " &
+                uOut.sDesc &= iStep.ToString & ") " & "Доплата за верхнее подключение. Код: " &
                 sCalcCode & ", цена: " & CType(.dFullPrice, String) & " €." & vbNewLine
-                iShelve += 1
+                iStep += 1
             End With
         End If
 
         ' Теплообменник
-        If Not Calculate_NS(uIn, uOut, iShelve) Then
+        If Not Calculate_NS(uIn, uOut, iStep) Then
             Return False
         End If
 
         ' Увеличение цены за удлиненные ножки
         If (uIn.iLength >= 40) AndAlso (uIn.iLength <= 120) Then
-            iDevide = 2
+            iFeetCount = 2
         ElseIf (uIn.iLength > 120) AndAlso (uIn.iLength <= 220) Then
-            iDevide = 3
+            iFeetCount = 3
         ElseIf (uIn.iLength > 220) AndAlso (uIn.iLength <= 300) Then
-            iDevide = 4
+            iFeetCount = 4
         End If
         ' Long feet (AL) are priced as one surcharge that already reflects their colour; standard
         ' feet are charged only when their colour differs from the first listed one.
@@ -330,27 +330,27 @@ Public Class csTempoFS
             Else
                 sCalcCode = "JHL.FEET_AL1_"
             End If
-            sCalcCode &= iDevide.ToString
-            If Not Calculate_Surcharge(sCalcCode, uOut, iShelve) Then
+            sCalcCode &= iFeetCount.ToString
+            If Not Calculate_Surcharge(sCalcCode, uOut, iStep) Then
                 Return False
             End If
             ' Увеличение цены за удлиненные ножки
         ElseIf uIn.sFeetColor <> Info.sFeetColor(0) Then
             ' Стоимость стандартных ножек другого цвета
-            sCalcCode = "JHL.FEET_AS1_" & iDevide.ToString
-            If Not Calculate_Surcharge(sCalcCode, uOut, iShelve) Then
+            sCalcCode = "JHL.FEET_AS1_" & iFeetCount.ToString
+            If Not Calculate_Surcharge(sCalcCode, uOut, iStep) Then
                 Return False
             End If
         End If
 
         ' Доплаты из-за высоты 20 или 30 мм
-        If Not Calculate_20x_30x_Feets(uIn, uOut, iShelve) Then
+        If Not Calculate_20x_30x_Feets(uIn, uOut, iStep) Then
             Return False
         End If
 
         ' Округление до десятых
         uOut.dPrice = Math.Round(uOut.dPrice, 1, MidpointRounding.AwayFromZero)
-        uOut.sDesc &= iShelve.ToString & ") Округление до десятых." & vbNewLine
+        uOut.sDesc &= iStep.ToString & ") Округление до десятых." & vbNewLine
 
         ' Добавляем закрывающую строку
         uOut.sDesc &= CALC_LINE
@@ -530,7 +530,7 @@ Public Class csTempoWall
         ' Ищем базовую модель
         ' Определяем находиться ли цвет среди белого или серого цвета
         Dim bStandardLength As Boolean
-        Dim iCurLength, iMaxLength, iShelve As Integer
+        Dim iCurLength, iMaxLength, iStep As Integer
 
         ' Сохраняем сгенерированный в бинарный код прибора
         uOut.sCode = Make_Code(uIn)
@@ -613,7 +613,7 @@ Public Class csTempoWall
         End With
 
         ' Определяем увеличение цены из-за различий типа подключения
-        iShelve = 2
+        iStep = 2
         ' Connection 00 goes into the catalogue code but carries no surcharge.
         If (uIn.sConnection = "30") Or (uIn.sConnection = "60") Then
             Dim sCalcCode As String = Nothing
@@ -646,20 +646,20 @@ Public Class csTempoWall
                     uOut.dWeight += .dWeight
                 End If
                 ' Заполняем описание
-                uOut.sDesc &= iShelve.ToString & ") " & "Доплата за верхнее подключение. Код: " &
+                uOut.sDesc &= iStep.ToString & ") " & "Доплата за верхнее подключение. Код: " &
                 sCalcCode & ", цена: " & CType(.dFullPrice, String) & " €." & vbNewLine
-                iShelve += 1
+                iStep += 1
             End With
         End If
 
         ' Теплообменник
-        If Not Calculate_NS(uIn, uOut, iShelve) Then
+        If Not Calculate_NS(uIn, uOut, iStep) Then
             Return False
         End If
 
         ' Округление до десятых
         uOut.dPrice = Math.Round(uOut.dPrice, 1, MidpointRounding.AwayFromZero)
-        uOut.sDesc &= iShelve.ToString & ") Округление до десятых." & vbNewLine
+        uOut.sDesc &= iStep.ToString & ") Округление до десятых." & vbNewLine
         ' Добавляем закрывающую строку
         uOut.sDesc &= CALC_LINE
         ' Добавляем итоговую цену
