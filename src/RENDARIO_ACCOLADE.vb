@@ -508,9 +508,8 @@ Public Class csDecoLouvreV
     ''' </summary>
     Public Overrides Function Calculate_All(ByVal uIn As IN_PRODUCT_DESC, _
                                             ByRef uOut As OUT_PRODUCT_DESC) As Boolean
-        Dim tempbool As Boolean = MyBase.Calculate_All(uIn, uOut)
         ' On failure uOut.sCode gets no suffix.
-        If tempbool = False Then Return False
+        If MyBase.Calculate_All(uIn, uOut) = False Then Return False
         ' Appends a slash and the version's first letter, for example "/R" for "Right". An empty
         ' sVersion leaves a trailing "/".
         uOut.sCode = uOut.sCode & "/" & Left$(uIn.sVersion, 1)

@@ -28,7 +28,7 @@ Public Class csCanalPlusP : Inherits csRendario
     '*******************************************************************************
 
     Public Overrides Sub Initialize()
-        Dim i, k, h As Integer
+        Dim i, k As Integer
         Info = New PRODUCT_DESC()
         LotusInfo = New LOTUS_DESC()
         Info.sName = "Canal Plus Polyester"
@@ -209,7 +209,7 @@ Public Class csCanalPlusP : Inherits csRendario
     Public Overrides Function Calculate_All(ByVal uIn As IN_PRODUCT_DESC, ByRef uOut As OUT_PRODUCT_DESC) As Boolean
         Dim uRadiator, uGrille As modDBs.DBFields
         Dim iLine, iHeight As Integer
-        Dim sCodeGrille, sTemp As String
+        Dim sCodeGrille As String
         Dim dCoeff, dNom As Double
 
         ' The order code is built before the height is changed below, so it keeps the height the

@@ -183,7 +183,7 @@ Public Class frmMDI
             iUpdatePeriod = My.Settings.UpdatePeriod
         Catch sUpdatePeriodException As Exception
             ' A missing period defaults to the weekly setting.
-            iUpdatePeriod = CType(1, Int16)
+            iUpdatePeriod = 1
         End Try
 
         ' Check for Lotus

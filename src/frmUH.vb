@@ -505,7 +505,7 @@ Public Class frmUH
     Private Sub cmdCalc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCalc.Click
         Dim dTempIn, dTempOut, dTempReq, dTempEnv, dV, dL, dW, dH, _
         dVolume, dRash, dRashReq, dTepNeed, dTepLoss, dSpecPot As Double
-        Dim iNom, iDT, iIsol, iVoltage, i As Integer
+        Dim iNom, iDT, i As Integer
         Dim sRec, sTemp As String
         Dim iPhase As Integer
 
@@ -599,7 +599,6 @@ Public Class frmUH
         End Select
         ' Speed item "1" has index 0, which selects Properties(0), the lowest-RPM row.
         iSpeed = cmbSpeed.SelectedIndex
-        iIsol = cmbIsol.SelectedIndex
 
         'Prepare Calc
         'Unit And Room Parameters

@@ -272,11 +272,6 @@ Friend Module modDBs
         dataReader.Close()
 
         'SEARCHING OF PARAMETERS
-        Dim iH As Double
-        Dim iL As Double
-        Dim iT As Double
-        Dim iP As Double
-        Dim iSP As Double
         Dim sDelta As String = modCommon.dDelta.ToString
         sDelta = Replace(sDelta, ",", ".")
         For i = 0 To sSearchPrefixes.GetUpperBound(0)

@@ -304,7 +304,7 @@ Module modLotus
 
     Public Function Save_Cards(ByRef uLotusIn() As modDBs.LotusFields, ByRef sMessage As String) As Boolean
 
-        Dim i As Integer, ilngFile As Integer
+        Dim i As Integer
         Dim ok As Boolean
         Dim sLogData As String, sFileName As String
 
@@ -370,7 +370,6 @@ Module modLotus
 
         'Create and open file
         sFileName = "Logs\" & Format(Date.Now, "yyyy.MM.dd") & " - JHL Data.log"
-        ilngFile = FreeFile()
 
         Try
             If Not Directory.Exists("Logs") Then
@@ -465,20 +464,20 @@ Module modLotus
                     sAuthor = uLotusDoc.Authors
 
                     If uLotusDoc.HasItem("iWarning") Then
-                        sWarning = CType(uLotusDoc.GetFirstItem("iWarning"), Domino.NotesItem).Text
+                        sWarning = uLotusDoc.GetFirstItem("iWarning").Text
                     Else
-                        sWarning = CStr(0)
+                        sWarning = "0"
                     End If
 
-                    uTable.Rows.Add(1, CType(uLotusDoc.GetFirstItem("PartN"), Domino.NotesItem).Text, CType(uLotusDoc.GetFirstItem("Gr"), Domino.NotesItem).Text, _
-                                    CType(uLotusDoc.GetFirstItem("Product"), Domino.NotesItem).Text, CType(uLotusDoc.GetFirstItem("Price"), Domino.NotesItem).Text, _
-                                    CType(uLotusDoc.GetFirstItem("FirmMnf"), Domino.NotesItem).Text, CType(uLotusDoc.GetFirstItem("SkMnf"), Domino.NotesItem).Text, _
-                                    CType(uLotusDoc.GetFirstItem("Weight"), Domino.NotesItem).Text, CType(uLotusDoc.GetFirstItem("MinQty"), Domino.NotesItem).Text, _
-                                    CType(uLotusDoc.GetFirstItem("Msr"), Domino.NotesItem).Text, CType(uLotusDoc.GetFirstItem("ItemBox"), Domino.NotesItem).Text, _
-                                    CType(uLotusDoc.GetFirstItem("Firm"), Domino.NotesItem).Text, CType(uLotusDoc.GetFirstItem("Comment"), Domino.NotesItem).Text, _
-                                    CType(uLotusDoc.GetFirstItem("PartN_Old"), Domino.NotesItem).Text, _
-                                    CType(uLotusDoc.GetFirstItem("Manufacturer_Part_"), Domino.NotesItem).Text, _
-                                    CType(uLotusDoc.GetFirstItem("Sk"), Domino.NotesItem).Text, uLotusDoc.LastModified, _
+                    uTable.Rows.Add(1, uLotusDoc.GetFirstItem("PartN").Text, uLotusDoc.GetFirstItem("Gr").Text, _
+                                    uLotusDoc.GetFirstItem("Product").Text, uLotusDoc.GetFirstItem("Price").Text, _
+                                    uLotusDoc.GetFirstItem("FirmMnf").Text, uLotusDoc.GetFirstItem("SkMnf").Text, _
+                                    uLotusDoc.GetFirstItem("Weight").Text, uLotusDoc.GetFirstItem("MinQty").Text, _
+                                    uLotusDoc.GetFirstItem("Msr").Text, uLotusDoc.GetFirstItem("ItemBox").Text, _
+                                    uLotusDoc.GetFirstItem("Firm").Text, uLotusDoc.GetFirstItem("Comment").Text, _
+                                    uLotusDoc.GetFirstItem("PartN_Old").Text, _
+                                    uLotusDoc.GetFirstItem("Manufacturer_Part_").Text, _
+                                    uLotusDoc.GetFirstItem("Sk").Text, uLotusDoc.LastModified, _
                                     sAuthor(UBound(sAuthor)).ToString, uLotusDoc.NoteID, sWarning)
 
                     Release_Lotus()
@@ -530,20 +529,20 @@ Module modLotus
                     sAuthor = uLotusDoc.Authors
 
                     If uLotusDoc.HasItem("iWarning") Then
-                        sWarning = CType(uLotusDoc.GetFirstItem("iWarning"), Domino.NotesItem).Text
+                        sWarning = uLotusDoc.GetFirstItem("iWarning").Text
                     Else
-                        sWarning = CStr(0)
+                        sWarning = "0"
                     End If
 
-                    uTable.Rows.Add(i, CType(uLotusDoc.GetFirstItem("PartN"), Domino.NotesItem).Text, CType(uLotusDoc.GetFirstItem("Gr"), Domino.NotesItem).Text, _
-                                    CType(uLotusDoc.GetFirstItem("Product"), Domino.NotesItem).Text, CType(uLotusDoc.GetFirstItem("Price"), Domino.NotesItem).Text, _
-                                    CType(uLotusDoc.GetFirstItem("FirmMnf"), Domino.NotesItem).Text, CType(uLotusDoc.GetFirstItem("SkMnf"), Domino.NotesItem).Text, _
-                                    CType(uLotusDoc.GetFirstItem("Weight"), Domino.NotesItem).Text, CType(uLotusDoc.GetFirstItem("MinQty"), Domino.NotesItem).Text, _
-                                    CType(uLotusDoc.GetFirstItem("Msr"), Domino.NotesItem).Text, CType(uLotusDoc.GetFirstItem("ItemBox"), Domino.NotesItem).Text, _
-                                    CType(uLotusDoc.GetFirstItem("Firm"), Domino.NotesItem).Text, CType(uLotusDoc.GetFirstItem("Comment"), Domino.NotesItem).Text, _
-                                    CType(uLotusDoc.GetFirstItem("PartN_Old"), Domino.NotesItem).Text, _
-                                    CType(uLotusDoc.GetFirstItem("Manufacturer_Part_"), Domino.NotesItem).Text, _
-                                    CType(uLotusDoc.GetFirstItem("Sk"), Domino.NotesItem).Text, uLotusDoc.LastModified, _
+                    uTable.Rows.Add(i, uLotusDoc.GetFirstItem("PartN").Text, uLotusDoc.GetFirstItem("Gr").Text, _
+                                    uLotusDoc.GetFirstItem("Product").Text, uLotusDoc.GetFirstItem("Price").Text, _
+                                    uLotusDoc.GetFirstItem("FirmMnf").Text, uLotusDoc.GetFirstItem("SkMnf").Text, _
+                                    uLotusDoc.GetFirstItem("Weight").Text, uLotusDoc.GetFirstItem("MinQty").Text, _
+                                    uLotusDoc.GetFirstItem("Msr").Text, uLotusDoc.GetFirstItem("ItemBox").Text, _
+                                    uLotusDoc.GetFirstItem("Firm").Text, uLotusDoc.GetFirstItem("Comment").Text, _
+                                    uLotusDoc.GetFirstItem("PartN_Old").Text, _
+                                    uLotusDoc.GetFirstItem("Manufacturer_Part_").Text, _
+                                    uLotusDoc.GetFirstItem("Sk").Text, uLotusDoc.LastModified, _
                                     sAuthor(UBound(sAuthor)).ToString, uLotusDoc.NoteID, sWarning)
                     i += 1
 
