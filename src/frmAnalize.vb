@@ -11,7 +11,6 @@ Public Class frmAnalize
     ''' The result of the last calculation, read by mnuAnalizeFillFields.
     ''' </summary>
     Private uDescOut As csRendario.OUT_PRODUCT_DESC = Nothing
-    Private iAnalizeType As Integer
     ''' <summary>
     ''' Backs the grid. Row states (Deleted, Unchanged) drive Reject and the row indices used by
     ''' Update_Info.
@@ -163,7 +162,7 @@ Public Class frmAnalize
 
                 uRow = uAnalizedTable.Rows(iCounter)
 
-                Dim sCodeToAnalize As String = uRow(1).ToString
+                Dim sCodeToAnalize As String = uRow(TC.Code).ToString
 
                 uInput = Nothing
                 uAnalizer = Nothing
@@ -199,7 +198,7 @@ Public Class frmAnalize
                                             ' that cannot be read as a number throws. The Catch
                                             ' below then stops the whole loop, and rows checked so
                                             ' far keep their deletions.
-                                            If uRow(4).ToString = Me.uDescOut.dPrice Then
+                                            If uRow(TC.Price).ToString = Me.uDescOut.dPrice Then
                                                 ' The row is only marked Deleted, not removed. Row
                                                 ' indices stay stable for the rest of the loop, the
                                                 ' grid hides the row, and RejectChanges can restore
@@ -303,7 +302,7 @@ Public Class frmAnalize
                 uAnalizer = Nothing
 
                 uRow = Me.uTable.Rows(i)
-                bDone = Analize_Code(uRow(1).ToString, uInput, uAnalizer)
+                bDone = Analize_Code(uRow(TC.Code).ToString, uInput, uAnalizer)
 
                 If bDone = True Then
 
@@ -320,7 +319,7 @@ Public Class frmAnalize
                                 ' Здесь происходит сохранение
                                 If (bDone = True) Then
 
-                                    If uRow(1).ToString = Me.uDescOut.sCode Then
+                                    If uRow(TC.Code).ToString = Me.uDescOut.sCode Then
 
 
                                         sName = Me.uDescOut.sName
@@ -365,20 +364,20 @@ Public Class frmAnalize
                                             .sManCode = Me.uDescOut.sCode
                                             .dPrice = Me.uDescOut.dPrice
                                             .dWeight = Me.uDescOut.dWeight
-                                            .sOldCode = uRow(13).ToString
-                                            .sProducer = uRow(5).ToString
-                                            .sSupplier = uRow(11).ToString
-                                            .sMesure = uRow(9).ToString
+                                            .sOldCode = uRow(TC.OldCode).ToString
+                                            .sProducer = uRow(TC.Producer).ToString
+                                            .sSupplier = uRow(TC.Supplier).ToString
+                                            .sMesure = uRow(TC.Mesure).ToString
                                             ' Val takes the leading number and gives 0 for text
                                             ' without one. For example, "12 pcs" gives 12 and ""
                                             ' gives 0.
-                                            .iCountInBox = CInt(Val(uRow(10).ToString))
+                                            .iCountInBox = CInt(Val(uRow(TC.CountInBox).ToString))
                                             .iDiscount = 0
-                                            .iMinQuantity = CInt(Val(uRow(8).ToString))
+                                            .iMinQuantity = CInt(Val(uRow(TC.MinQuantity).ToString))
                                             .sComments = "Added by JHL (expert mode, Lotus window, AU) v. " & Application.ProductVersion
                                             ' Carries the row's document ID, in the same way the
                                             ' single-card save takes it from txtCode.Tag.
-                                            .sDocID = uRow(18).ToString
+                                            .sDocID = uRow(TC.DocID).ToString
                                             ' Any non-empty warning text from the calculation sets
                                             ' the card's warning flag.
                                             If Not Me.uDescOut.sWarning = Nothing Then .iWarning = 1 Else .iWarning = 0
@@ -951,32 +950,32 @@ Public Class frmAnalize
             ' Remove_True leaves no rows.
             If Me.dgrLotus.RowCount > iRow Then
 
-                Me.txtManCode.Text = Me.dgrLotus.Item(14, iRow).Value.ToString
-                Me.txtOldCode.Text = Me.dgrLotus.Item(13, iRow).Value.ToString
+                Me.txtManCode.Text = Me.dgrLotus.Item(TC.ManCode, iRow).Value.ToString
+                Me.txtOldCode.Text = Me.dgrLotus.Item(TC.OldCode, iRow).Value.ToString
 
-                Me.txtPrice.Text = Me.dgrLotus.Item(4, iRow).Value.ToString
-                Me.txtWeight.Text = Me.dgrLotus.Item(7, iRow).Value.ToString
-                Me.txtComment.Text = Me.dgrLotus.Item(12, iRow).Value.ToString
-                Me.txtMesure.Text = Me.dgrLotus.Item(9, iRow).Value.ToString
-                Me.txtCountInBox.Text = Me.dgrLotus.Item(10, iRow).Value.ToString
+                Me.txtPrice.Text = Me.dgrLotus.Item(TC.Price, iRow).Value.ToString
+                Me.txtWeight.Text = Me.dgrLotus.Item(TC.Weight, iRow).Value.ToString
+                Me.txtComment.Text = Me.dgrLotus.Item(TC.Comments, iRow).Value.ToString
+                Me.txtMesure.Text = Me.dgrLotus.Item(TC.Mesure, iRow).Value.ToString
+                Me.txtCountInBox.Text = Me.dgrLotus.Item(TC.CountInBox, iRow).Value.ToString
 
-                Me.txtName.Text = Me.dgrLotus.Item(3, iRow).Value.ToString
-                Me.txtGroup.Text = Me.dgrLotus.Item(2, iRow).Value.ToString
-                Me.txtDiscount.Text = Me.dgrLotus.Item(6, iRow).Value.ToString
-                Me.txtProducer.Text = Me.dgrLotus.Item(5, iRow).Value.ToString
-                Me.txtSupplier.Text = Me.dgrLotus.Item(11, iRow).Value.ToString
+                Me.txtName.Text = Me.dgrLotus.Item(TC.Name, iRow).Value.ToString
+                Me.txtGroup.Text = Me.dgrLotus.Item(TC.Group, iRow).Value.ToString
+                Me.txtDiscount.Text = Me.dgrLotus.Item(TC.Discount, iRow).Value.ToString
+                Me.txtProducer.Text = Me.dgrLotus.Item(TC.Producer, iRow).Value.ToString
+                Me.txtSupplier.Text = Me.dgrLotus.Item(TC.Supplier, iRow).Value.ToString
 
-                Me.txtModified.Text = Me.dgrLotus.Item(16, iRow).Value.ToString & "; " & Me.dgrLotus.Item(17, iRow).Value.ToString
+                Me.txtModified.Text = Me.dgrLotus.Item(TC.Modified, iRow).Value.ToString & "; " & Me.dgrLotus.Item(TC.ModifiedBy, iRow).Value.ToString
 
                 ' The code is set last on purpose. Setting txtCode.Text fires Analize, which
                 ' compares the code and price against the calculation, so txtPrice must already
                 ' hold this row's value.
-                Me.txtCode.Text = Me.dgrLotus.Item(1, iRow).Value.ToString
+                Me.txtCode.Text = Me.dgrLotus.Item(TC.Code, iRow).Value.ToString
 
-                Me.txtCode.Tag = Me.dgrLotus.Item(18, iRow).Value.ToString
+                Me.txtCode.Tag = Me.dgrLotus.Item(TC.DocID, iRow).Value.ToString
                 ' Accepts "True"/"False" or a number, where 0 means False. Other text throws, and
                 ' the Catch leaves the fields filled so far in place.
-                Me.cbxWarning.Checked = CType(Me.dgrLotus.Item(19, iRow).Value.ToString, Boolean)
+                Me.cbxWarning.Checked = CType(Me.dgrLotus.Item(TC.Warning, iRow).Value.ToString, Boolean)
 
             Else
 
@@ -1071,7 +1070,6 @@ Public Class frmAnalize
 
     Private Sub mnuExportExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExportExcel.Click
 
-        Dim sFileName As String
         Dim xlApplication As Object
         Dim xlWorkBook As Object
         Dim xlWorkSheet As Object
@@ -1085,7 +1083,6 @@ Public Class frmAnalize
             Exit Sub
         End If
 
-        sFileName = Nothing
 
         Try
             ' Late-bound Excel automation requires Excel to be installed. The workbook is left
