@@ -19,7 +19,6 @@ Public Class frmCC
     Private imgTABParts(1) As Image
     Private imgTABDB(1) As Image
     Private imgTABUnit(1) As Image
-    Private imgTABUH(1) As Image
     ''' <summary>
     ''' Filled by cmdCalc_Click in the same order as lstModels.Items, so a list index is also an
     ''' index into this array.

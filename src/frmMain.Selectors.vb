@@ -9,7 +9,7 @@ Partial Public Class frmMain
         ' Read before clearing, so the same height stays selected when the new type also offers
         ' it. For example, 600 stays chosen if the new list holds 600; otherwise the first height
         ' is taken.
-        Dim idd As Integer = Val(cmbHeight.Text)
+        Dim iOldHeight As Integer = Val(cmbHeight.Text)
         ' Clearing the list and setting SelectedIndex below fires cmbHeight_SelectedIndexChanged,
         ' which refills length, connection and version. Each type needs at least one height, or
         ' SelectedIndex = 0 throws.
@@ -17,7 +17,7 @@ Partial Public Class frmMain
         For i As Integer = 0 To UBound(uRendario(iClassIndex).Info.uDimensionType(cmbType.SelectedIndex).uHeight)
             cmbHeight.Items.Add(uRendario(iClassIndex).Info.uDimensionType(cmbType.SelectedIndex).uHeight(i).iHeight)
         Next
-        k = cmbHeight.Items.IndexOf(idd)
+        k = cmbHeight.Items.IndexOf(iOldHeight)
         If k >= 0 Then
             cmbHeight.SelectedIndex = k
         Else
@@ -44,13 +44,13 @@ Partial Public Class frmMain
     End Sub
     Private Sub cmbHeight_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbHeight.SelectedIndexChanged
         Dim m As Integer, k As Integer
-        Dim idd As Integer = Val(cmbLength.Text)
+        Dim iOldLength As Integer = Val(cmbLength.Text)
         cmbLength.Items.Clear()
         For i As Integer = 0 To UBound(uRendario(iClassIndex).Info.uDimensionType(cmbType.SelectedIndex).uHeight(cmbHeight.SelectedIndex).iLength)
             cmbLength.Items.Add(uRendario(iClassIndex).Info.uDimensionType(cmbType.SelectedIndex).uHeight(cmbHeight.SelectedIndex).iLength(i)) 'allows more than 10 options.
         Next
 
-        k = cmbLength.Items.IndexOf(idd)
+        k = cmbLength.Items.IndexOf(iOldLength)
         If k >= 0 Then
             cmbLength.SelectedIndex = k
         Else
@@ -78,14 +78,14 @@ Partial Public Class frmMain
 
         End If
 
-        Dim iv As String = cmbVersion.Text
+        Dim sOldVersion As String = cmbVersion.Text
         ' Without versions the list is left as it was rather than emptied.
         If uRendario(iClassIndex).Info.bVersion = True Then
             cmbVersion.Items.Clear()
             For i As Integer = 0 To UBound(uRendario(iClassIndex).Info.uDimensionType(cmbType.SelectedIndex).uHeight(cmbHeight.SelectedIndex).sVersion)
                 cmbVersion.Items.Add(uRendario(iClassIndex).Info.uDimensionType(cmbType.SelectedIndex).uHeight(cmbHeight.SelectedIndex).sVersion(i))
             Next
-            m = cmbVersion.Items.IndexOf(iv)
+            m = cmbVersion.Items.IndexOf(sOldVersion)
             If m >= 0 Then
                 cmbVersion.SelectedIndex = m
             Else

@@ -16,7 +16,7 @@ Module modCommon
 
     Public xUpdate As csUpdate      ' Информация обновления
     Public dLastUpdate As Date      ' Время последнего обновления
-    Public iUpdatePeriod As Integer ' Период обновления (в днях)
+    Public iUpdatePeriod As Integer ' Период обновления (0 - ежедневно, 1 - еженедельно, 2 - ежемесячно)
 
     ''' <summary>
     ''' Информация об обновлении
