@@ -32,7 +32,7 @@ Public Class frmUpdate
             txtDesc.Text = "В процессе обновления произошла ошибка!. " & xUpdate.sError
             cmdUpdate.Enabled = False
         Else
-            If xUpdate.sVersion <> Nothing AndAlso New Version(Application.ProductVersion) < New Version(xUpdate.sVersion.Trim()) Then
+            If Is_Update_Newer() Then
                 lblTitle.Text = "Доступно обновление для " & Application.ProductName & "!"
                 txtDesc.Text = xUpdate.sDesc
                 cmdUpdate.Enabled = True

@@ -58,6 +58,13 @@ Module modCommon
     ''' Берет информацию об обновлении со своего сервера
     ''' </summary>
     ''' <param name="bMode">True - вызов открывает форму обновления</param>
+    ''' <summary>
+    ''' True when the server's version is later than this program's, compared part by part.
+    ''' </summary>
+    Public Function Is_Update_Newer() As Boolean
+        Return xUpdate.sVersion <> Nothing AndAlso New Version(System.Windows.Forms.Application.ProductVersion) < New Version(xUpdate.sVersion.Trim())
+    End Function
+
     Public Sub Get_Info_Update(ByVal bMode As Boolean)
         Dim UpLoc = New Uri(My.Settings.UpdateUrl)
         Dim xtr As System.Xml.XmlTextReader = Nothing
@@ -94,8 +101,7 @@ Module modCommon
         End Try
 
         Try
-            Dim ver As New Version(System.Windows.Forms.Application.ProductVersion)
-            If xUpdate.sVersion <> Nothing AndAlso ver < New Version(xUpdate.sVersion.Trim()) Then
+            If Is_Update_Newer() Then
                 bMode = True
             End If
         Catch exp As Exception
