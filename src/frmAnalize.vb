@@ -141,7 +141,7 @@ Public Class frmAnalize
         Dim uRow As System.Data.DataRow
         Dim ex As Exception
 
-        iQuantity = Me.uTable.Rows().Count
+        If Not Me.uTable Is Nothing Then iQuantity = Me.uTable.Rows().Count
 
         If iQuantity < 1 Then
             Me.Print_Status("Нет данных для анализа...")
@@ -428,6 +428,8 @@ Public Class frmAnalize
 
         Catch ex
             Me.txtAnalize.Text = ex.Message
+            Me.pgbTime.Visible = False
+            Me.Lock_Controls(False)
         End Try
 
     End Sub
@@ -662,11 +664,15 @@ Public Class frmAnalize
                 bDone = FindAny_Lotus_Table(sQuery, modLotus.LST.CodeOrName, sDocID, uTable)
                 If bDone Then
                     uRow = Me.dgrLotus.CurrentRow
-                    For iCounter = 0 To uRow.Cells.Count - 1
-                        uRow.Cells(iCounter).Value = uTable.Rows(0)(iCounter)
-                    Next iCounter
-                    ' Commits the refreshed values so a later Reject does not roll them back.
-                    Me.uTable.AcceptChanges()
+                    ' With no current row (before a search, or after an empty one) there is no
+                    ' grid row to refresh.
+                    If Not uRow Is Nothing Then
+                        For iCounter = 0 To uRow.Cells.Count - 1
+                            uRow.Cells(iCounter).Value = uTable.Rows(0)(iCounter)
+                        Next iCounter
+                        ' Commits the refreshed values so a later Reject does not roll them back.
+                        Me.uTable.AcceptChanges()
+                    End If
 
                     ' Обновляем статус
                     Me.Analize()
@@ -1065,7 +1071,7 @@ Public Class frmAnalize
     Private Sub mnuAnalizeReject_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAnalizeReject.Click
         ' Restores every row deleted since the last AcceptChanges, which is done by a search, a
         ' single save or Update_Info.
-        Me.uTable.RejectChanges()
+        If Not Me.uTable Is Nothing Then Me.uTable.RejectChanges()
     End Sub
 
     Private Sub mnuExportExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExportExcel.Click

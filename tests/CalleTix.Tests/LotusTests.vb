@@ -81,6 +81,26 @@ Public Class LotusTests
     End Sub
 
     <Fact>
+    Public Sub ExpertWindowWorksBeforeAnySearch()
+        SignedIn()
+        bAllowExpertFeatures = True
+        Dim f As New frmAnalize
+        f.Show()
+        f.mnuAnalizeReject.PerformClick()
+        f.mnuAnalizeRemoveTrue.PerformClick()
+        Assert.Contains("Нет данных для анализа...", f.lblStatus.Text)
+
+        ' A new card typed in with no grid row to refresh.
+        f.txtCode.Text = "NEW" & Now.Ticks.ToString : f.txtManCode.Text = "M1" : f.txtName.Text = "Card"
+        f.txtGroup.Text = "G" : f.txtDiscount.Text = "D" : f.txtProducer.Text = "P" : f.txtSupplier.Text = "S"
+        f.txtMesure.Text = "шт" : f.txtPrice.Text = "12" : f.txtWeight.Text = "1" : f.txtCountInBox.Text = "1"
+        f.mnuFileSave.PerformClick()
+        Assert.Contains("Сохранение успешно!", f.lblStatus.Text)
+        f.Close()
+        bAllowExpertFeatures = False
+    End Sub
+
+    <Fact>
     Public Sub OfficeSettingPicksTheLotusServer()
         For Each uOffice In {({"Санкт-Петербург", "spb-server.example", "SPB\pricelst.nsf"}),
                            ({"Киев", "kiev-server.example", "CKAT\pricelst.nsf"}),
