@@ -19,7 +19,7 @@ Public Class frmUpdate
             If Not Strings.Right(sFile, 1) = "\" Then
                 sFile = sFile & "\"
             End If
-            sFile = sFile & xUpdate.sLoader
+            sFile = sFile & Path.GetFileName(xUpdate.sLoader)
             Client.DownloadFileAsync(New Uri(xUpdate.sLink), sFile)
         Catch ex As Exception
             txtDesc.Text = ex.Message
