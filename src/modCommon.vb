@@ -55,16 +55,16 @@ Module modCommon
     End Sub
 
     ''' <summary>
-    ''' Берет информацию об обновлении со своего сервера
-    ''' </summary>
-    ''' <param name="bMode">True - вызов открывает форму обновления</param>
-    ''' <summary>
     ''' True when the server's version is later than this program's, compared part by part.
     ''' </summary>
     Public Function Is_Update_Newer() As Boolean
         Return xUpdate.sVersion <> Nothing AndAlso New Version(System.Windows.Forms.Application.ProductVersion) < New Version(xUpdate.sVersion.Trim())
     End Function
 
+    ''' <summary>
+    ''' Берет информацию об обновлении со своего сервера
+    ''' </summary>
+    ''' <param name="bMode">True - вызов открывает форму обновления</param>
     Public Sub Get_Info_Update(ByVal bMode As Boolean)
         Dim UpLoc = New Uri(My.Settings.UpdateUrl)
         Dim xtr As System.Xml.XmlTextReader = Nothing
